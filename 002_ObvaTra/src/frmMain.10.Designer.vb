@@ -1,0 +1,50 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblRunTimeStatistics As System.Windows.Forms.Label
+    Friend WithEvents Label71 As System.Windows.Forms.Label
+    Friend WithEvents Label72 As System.Windows.Forms.Label
+    Friend WithEvents lblRatioLearningDataStable As System.Windows.Forms.Label
+    Friend WithEvents lblRatioLearningPhase As System.Windows.Forms.Label
+    Friend WithEvents btnClearRealTimeEventLog As System.Windows.Forms.Button
+    Friend WithEvents lblRatioToleranceValue As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents lblLearningPhaseMessage As System.Windows.Forms.Label
+    Friend WithEvents lblSampleCountGear7 As System.Windows.Forms.Label
+    Friend WithEvents lblSampleCountGear6 As System.Windows.Forms.Label
+    Friend WithEvents lblSampleCountGear5 As System.Windows.Forms.Label
+    Friend WithEvents lblSampleCountGear4 As System.Windows.Forms.Label
+    Friend WithEvents lblSampleCountGear3 As System.Windows.Forms.Label
+    Friend WithEvents lblSampleCountGear2 As System.Windows.Forms.Label
+    Friend WithEvents lblSampleCountGear1 As System.Windows.Forms.Label
+    Friend WithEvents lblRealTimeForceValue As System.Windows.Forms.Label
+    Friend WithEvents updShiftForce67 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftForce56 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftForce45 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftForce34 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftForce23 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftForce12 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipForce76 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipForce65 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipForce54 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipForce43 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipForce32 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipForce21 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftTime67 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftTime56 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftTime45 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftTime34 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftTime23 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updShiftTime12 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipTime76 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipTime65 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipTime54 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipTime43 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipTime32 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipTime21 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipTimeFromUnknownGear As System.Windows.Forms.NumericUpDown
+    Friend WithEvents updBlipForceFromUnknownGear As System.Windows.Forms.NumericUpDown
+    Friend WithEvents lblBlipCriterionMsFromUnknownGear As System.Windows.Forms.Label
+    Friend WithEvents lblBlipCriterionKgFromUnknownGear As System.Windows.Forms.Label
+    Friend WithEvents lblBlipCriterionFromUnknownGear As System.Windows.Forms.Label
+End Class

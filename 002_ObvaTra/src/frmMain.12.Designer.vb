@@ -1,0 +1,73 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents gbxOutput2Config As System.Windows.Forms.GroupBox
+    Friend WithEvents gbxOutput2Output As System.Windows.Forms.GroupBox
+    Friend WithEvents rbOutput2Output_SignalLevel_NormallyTakenToGnd_TakenTo12vForOp As System.Windows.Forms.RadioButton
+    Friend WithEvents rbOutput2Output_SignalLevel_NormallyTakenTo12v_TakenToGndForOp As System.Windows.Forms.RadioButton
+    Friend WithEvents gbxOutput2Function As System.Windows.Forms.GroupBox
+    Friend WithEvents rbOutput2Function_Shift As System.Windows.Forms.RadioButton
+    Friend WithEvents rbOutput2Function_Blip As System.Windows.Forms.RadioButton
+    Friend WithEvents rbOutput2Function_CanData As System.Windows.Forms.RadioButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+
+    Friend WithEvents tabHMSS As System.Windows.Forms.TabPage
+    Friend WithEvents lblHMSSNoteOnMaxKillTimes As System.Windows.Forms.Label
+    Friend WithEvents prgRatioLearning_CurrentSegment As System.Windows.Forms.ProgressBar
+    Friend WithEvents prgRatioLearning_Overall As System.Windows.Forms.ProgressBar
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents lblCurrentCalibrationValue As System.Windows.Forms.Label
+    Friend WithEvents lblHMSSLifetimeTimeSaved As System.Windows.Forms.Label
+    Friend WithEvents lblLifetimeHMSSTimeSavedLabel As System.Windows.Forms.Label
+    Friend WithEvents tabFirmware As System.Windows.Forms.TabPage
+    Friend WithEvents btnOpenHex As System.Windows.Forms.Button
+    Friend WithEvents btnUpdateFirmware As System.Windows.Forms.Button
+    Friend WithEvents ssStatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents lblHexFilePath As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents lblApplicationInDevice As System.Windows.Forms.Label
+    Friend WithEvents lblHexFileVersionInfo As System.Windows.Forms.Label
+    Friend WithEvents lblDeviceFound As System.Windows.Forms.Label
+    Friend WithEvents lblBootLoaderVersion As System.Windows.Forms.Label
+    Friend WithEvents rtxLogDisplay As System.Windows.Forms.RichTextBox
+    Friend WithEvents GrpStatus As System.Windows.Forms.GroupBox
+    Friend WithEvents ipgStatusProgressBar As System.Windows.Forms.ProgressBar
+    Friend WithEvents lblStatus As System.Windows.Forms.Label
+    Friend WithEvents chkDevelopmentLogging As System.Windows.Forms.CheckBox
+    Friend WithEvents lblOverallLearningProgress As System.Windows.Forms.Label
+
+    Friend WithEvents IndexToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SearchToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabExternalInput As System.Windows.Forms.TabPage
+    Friend WithEvents gbxInput_CrankPositionSensorType As System.Windows.Forms.GroupBox
+    Friend WithEvents lblInput_NumberOfTeeth As System.Windows.Forms.Label
+    Friend WithEvents updInput_RpmPulseWheelUnkeyedToothCount As System.Windows.Forms.NumericUpDown
+    Friend WithEvents rbInput_CrankPositionSensorType_Unkeyed As System.Windows.Forms.RadioButton
+    Friend WithEvents rbInput_CrankPositionSensorType_Keyed As System.Windows.Forms.RadioButton
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents gbxInput_SpeedPulseConfiguration As System.Windows.Forms.GroupBox
+    Friend WithEvents updInput_PulsesPerFrontSprocketRotation As System.Windows.Forms.NumericUpDown
+    Protected WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents btnInput_CKPSWhatsThis As System.Windows.Forms.Button
+    Friend WithEvents btnFailsafes_TooManyBlipsWhatsThis As System.Windows.Forms.Button
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents chkUseHmssShiftTechnology As System.Windows.Forms.CheckBox
+    Friend WithEvents btnWhatsIsHMSS As Button
+    Friend WithEvents lblSessionNumber As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents chkComputeSpeed As CheckBox
+    Friend WithEvents gbxInput_SpeedCalculation As GroupBox
+    Friend WithEvents chkKMH As CheckBox
+    Protected WithEvents lblSpeedUnits As Label
+    Protected WithEvents lblSpeedLabel As Label
+    Protected WithEvents lblSpeed As Label
+    Friend WithEvents updTireNumber3 As NumericUpDown
+    Friend WithEvents updTireNumber2 As NumericUpDown
+    Protected WithEvents lblTireNumbers As Label
+    Friend WithEvents updTireNumber1 As NumericUpDown
+    Protected WithEvents lblSprocketTeethSlash As Label
+    Friend WithEvents updRearSprocketTeeth As NumericUpDown
+    Protected WithEvents lblSprocketTeeth As Label
+    Friend WithEvents updFrontSprocketTeeth As NumericUpDown
+End Class
