@@ -97,6 +97,14 @@ Public Class FirmwareInfo
         Return lReturnValue.ToString
     End Function
 
+    ''' <summary>
+    ''' Firmware type IDs that a restricted boot loader takes: Application is the RL type (2) in
+    ''' FirmwareTypes.
+    ''' </summary>
+    Public Enum ceFirmwareInApplicableType As UInt32
+        Application = 2UI
+    End Enum
+
     Public Delegate Sub FirmwareInfoInfoEventHandler(ByRef asDescription As String)
     Public Delegate Sub FirmwareInfoErrorEventHandler(ByRef asDescription As String)
 
