@@ -58,6 +58,14 @@ Public Class GpShifterUSB
     ''' </summary>
     Public ibBootLoaderWillAcceptFirmwareType As Byte = 0
 
+    ''' <summary>
+    ''' What GetBootLoaderAcceptsFirmwareType reports: 0 and 1 take any shifter HEX file, 2 only
+    ''' the RL type (FirmwareInfo.ceFirmwareInApplicableType.Application).
+    ''' </summary>
+    Public Enum eBootLoaderAppFirmwareRestriction As Byte
+        ApplicationFirmwareOnly = 2
+    End Enum
+
 #End Region
 
 #Region "Public Events"

@@ -152,7 +152,7 @@ Partial Public Class frmMain
         RequestDeviceConfig()
     End Sub
 
-    Private Sub btnTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnTest_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTest.Click
         frmParcFermeInfo.ShowDialog(Me)
         ' frmParcFermeInfo is the form's default instance, so iboolCanceled reflects the dialog
         ' just closed.

@@ -255,7 +255,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub updCylinderCount_ValueChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub updCylinderCount_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles updInput_CylinderCount.ValueChanged
 
         UpdatePowerStrokeBitCheckboxVisibility()
 
@@ -286,7 +286,7 @@ Partial Public Class frmMain
 
     End Function
 
-    Private Sub chkInput_CylindersLocked_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chkInput_CylindersLocked_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkInput_CylindersLocked.CheckedChanged
 
         ' The cylinder count can be edited only with Output 1 set to shift, high-current
         ' normally-12V wiring and RPM connected, and only when unlocked.

@@ -337,7 +337,7 @@ Partial Public Class frmMain
     End If
   End Sub
 
-  Private Sub chkLog_ClearShiftersEventLogLocked_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+  Private Sub chkLog_ClearShiftersEventLogLocked_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLog_ClearShiftersEventLogLocked.CheckedChanged
     If Not chkLog_ClearShiftersEventLogLocked.Checked Then
       Dim boolAuthorizationResult As Boolean
 
@@ -511,7 +511,7 @@ Partial Public Class frmMain
     rtxLogDisplay.ScrollToCaret()
   End Sub
 
-  Protected Sub iGpShifter_ProgressBarUpdate(ByVal aui32BytesWritten As UInt32, ByVal aui32PercentComplete As UInt32)
+  Protected Sub iGpShifter_ProgressBarUpdate(ByVal aui32BytesWritten As UInt32, ByVal aui32PercentComplete As UInt32) Handles iGpShifterUSB.ProgressBarUpdate
     ' A report above the bar's Maximum is pinned to 100 rather than passed to Value, because Value
     ' throws for anything above Maximum.
     If aui32PercentComplete <= ipgStatusProgressBar.Maximum Then
@@ -521,11 +521,11 @@ Partial Public Class frmMain
     End If
   End Sub
 
-  Protected Sub iGpShifter_ShifterUsbInfo(ByRef asDescription As String)
+  Protected Sub iGpShifter_ShifterUsbInfo(ByRef asDescription As String) Handles iGpShifterUSB.ShifterUsbInfo
     FirmwareUpdateTab_LogLine(asDescription)
   End Sub
 
-  Protected Sub iGpShifter_ShifterUsbError(ByVal aiCode As Integer, ByRef asDescription As String)
+  Protected Sub iGpShifter_ShifterUsbError(ByVal aiCode As Integer, ByRef asDescription As String) Handles iGpShifterUSB.ShifterUsbError
     Dim iStartIdxForLastMessageBlockLine As Integer
 
     FirmwareUpdateTab_LogLine("Error " & aiCode.ToString() & ": " & asDescription)
@@ -548,34 +548,34 @@ Partial Public Class frmMain
 
   End Sub
 
-  Protected Sub iGpShifter_ShifterUsbCurrentActionUpdate(ByRef asDescription As String)
+  Protected Sub iGpShifter_ShifterUsbCurrentActionUpdate(ByRef asDescription As String) Handles iGpShifterUSB.ShifterUsbCurrentActionUpdate
     lblStatus.Text = asDescription
   End Sub
 
-  Protected Sub iGpShifter_ShifterUsbReFlashSucceeded()
+  Protected Sub iGpShifter_ShifterUsbReFlashSucceeded() Handles iGpShifterUSB.ShifterUsbReFlashSucceeded
     lblStatus.Text = "Success."
     iboolFirmwareUpdateActuallyTookPlace = True
   End Sub
 
-  Protected Sub iGpShifter_ShifterUsbFailed()
+  Protected Sub iGpShifter_ShifterUsbFailed() Handles iGpShifterUSB.ShifterUsbFailed
     lblStatus.Text = "Failed."
   End Sub
 
-  Protected Sub iGpShifter_DeviceIdentified(ByRef asDeviceName As String)
+  Protected Sub iGpShifter_DeviceIdentified(ByRef asDeviceName As String) Handles iGpShifterUSB.DeviceIdentified
     lblDeviceFound.Text = "Device Found:   " & asDeviceName & "."
   End Sub
 
 
-  Protected Sub iGpShifter_ShifterUsbNoDeviceFound()
+  Protected Sub iGpShifter_ShifterUsbNoDeviceFound() Handles iGpShifterUSB.ShifterUsbNoDeviceFound
     lblStatus.Text = "No device found."
   End Sub
 
 
-  Protected Sub iGpShifter_BootLoaderVersionDiscovery(ByRef asDescription As String)
+  Protected Sub iGpShifter_BootLoaderVersionDiscovery(ByRef asDescription As String) Handles iGpShifterUSB.BootLoaderVersionDiscovery
     lblBootLoaderVersion.Text = asDescription
   End Sub
 
-  Protected Sub iGpShifter_ApplicationInDeviceDiscovery(ByRef asDescription As String)
+  Protected Sub iGpShifter_ApplicationInDeviceDiscovery(ByRef asDescription As String) Handles iGpShifterUSB.ApplicationInDeviceDiscovery
     lblApplicationInDevice.Text = asDescription
     ' The form is widened so the label's right edge stays 27 pixels inside it. For example, Left
     ' 300 plus Width 450 gives 750, which is over Width - 27, so Width becomes 777.
@@ -584,11 +584,11 @@ Partial Public Class frmMain
     End If
   End Sub
 
-  Protected Sub iHexFile_HexFileInfo(ByRef asDescription As String)
+  Protected Sub iHexFile_HexFileInfo(ByRef asDescription As String) Handles iHexFile.HexFileInfo
     FirmwareUpdateTab_LogLine(asDescription)
   End Sub
 
-  Protected Sub iHexFile_HexFileError(ByRef asDescription As String)
+  Protected Sub iHexFile_HexFileError(ByRef asDescription As String) Handles iHexFile.HexFileError
     Dim iStartIdxForLastMessageBlockLine As Integer
 
     FirmwareUpdateTab_LogLine(asDescription)
@@ -609,7 +609,7 @@ Partial Public Class frmMain
     Me.rtxLogDisplay.Select(rtxLogDisplay.TextLength, rtxLogDisplay.TextLength)
   End Sub
 
-  Protected Sub iHexFile_HexFileVersionDiscovery(ByRef asDescription As String)
+  Protected Sub iHexFile_HexFileVersionDiscovery(ByRef asDescription As String) Handles iHexFile.HexFileVersionDiscovery
     lblHexFileVersionInfo.Text = asDescription
     ' The form is widened so the label's right edge stays 27 pixels inside it.
     If lblHexFileVersionInfo.Left + lblHexFileVersionInfo.Width > Me.Width - 27 Then

@@ -239,7 +239,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim lstrVersion As String
         Dim sbAppCaptionBase As StringBuilder
@@ -389,7 +389,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub frmMain_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
 
         'Free the memory allocated previously by AllocHGlobal.
         If ipUnmanagedBroadcastDeviceInterfaceStructure <> IntPtr.Zero Then

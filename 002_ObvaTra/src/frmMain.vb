@@ -87,11 +87,6 @@ Partial Public Class frmMain
     Protected iclrFirmwareUpdateGoColor As Color
 #End Region
 #Region "General control"
-    ''' <summary>
-    ''' This is the sample count each ratio needs in phase 2, so 100 samples on one gear is 25% of
-    ''' the requirement.
-    ''' </summary>
-    Protected Const LEARNING__PHASE_2_PER_RATIO_SAMPLE_COUNT_REQUIREMENT As UInteger = 400
 
     'Here we declare two default values for use when there is an error determining the current speed sensitivity setting for the "NoAction" setting
     'which in this case can only be either speed or RPM.
