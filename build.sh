@@ -3,25 +3,23 @@
 set -euo pipefail
 cd "$(dirname "$0")"
 for proj in 001_GpFirmwareInfo/src/GpFirmwareInfo.vbproj 001_GpFirmwareInfo/Tests/GpFirmwareInfo.Tests.vbproj \
-            002_ObvaTra/src/ObvaTra.vbproj; do
+            002_ObvaTra/src/ObvaTra.vbproj 002_ObvaTra/Tests/ObvaTra.Tests.vbproj; do
   dotnet build -nologo -v q "$proj"
 done
 # The native stand-ins for hid.dll and user32.dll go beside ObvaTra.exe.
-out=002_ObvaTra/src/bin/Debug/net48
-gcc -shared -fPIC -o "$out/libhid.so" stubs/native/winapi.c
-gcc -shared -fPIC -o "$out/libuser32.so" stubs/native/winapi.c
+for out in 002_ObvaTra/src/bin/Debug/net48 002_ObvaTra/Tests/bin/Debug/net48; do
+  gcc -shared -fPIC -o "$out/libhid.so" stubs/native/winapi.c
+  gcc -shared -fPIC -o "$out/libuser32.so" stubs/native/winapi.c
+done
 runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe
-tests=(001_GpFirmwareInfo/Tests/bin/Debug/net48/GpFirmwareInfo.Tests.dll)
+tests=(001_GpFirmwareInfo/Tests/bin/Debug/net48/GpFirmwareInfo.Tests.dll 002_ObvaTra/Tests/bin/Debug/net48/ObvaTra.Tests.dll)
 run() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a "$@"; fi; }
 set +e
 run mono "$runner" "${tests[@]}" -noshadow | tee /tmp/xunit-summary.$$
 rc=${PIPESTATUS[0]}
 set -e
-line=$(grep -E 'Total: [0-9]+' /tmp/xunit-summary.$$ | tail -n 1)
+read -r total errors failed skipped < <(sed -nE 's/.*Total: *([0-9]+), Errors: *([0-9]+), Failed: *([0-9]+), Skipped: *([0-9]+).*/\1 \2 \3 \4/p' /tmp/xunit-summary.$$ |
+  awk '{t+=$1; e+=$2; f+=$3; s+=$4} END {print t+0, e+0, f+0, s+0}')
 rm -f /tmp/xunit-summary.$$
-total=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line")
-failed=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$line")
-errors=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line")
-skipped=$(sed -E 's/.*Skipped: ([0-9]+).*/\1/' <<<"$line")
 echo "$((total - failed - skipped)) passed, $((failed + errors)) failed, $skipped skipped"
 exit "$rc"

@@ -20,7 +20,7 @@ Public Class frmCanIdsTable
 
     Private Sub frmCanIdsTable_Load(sender As Object, e As EventArgs) Handles Me.Load
         lvwItems.Items.Clear()
-        AddItemsOf(frmMain.tabCanData)
+        AddItemsOf(CType(Me.Owner, frmMain).tabCanData)
     End Sub
 
     Private Sub AddItemsOf(ByVal aParent As Control)
