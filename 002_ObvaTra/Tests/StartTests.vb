@@ -9,3 +9,22 @@ Public Class StartTests
         End Using
     End Sub
 End Class
+
+Public Class SecondStartTests
+    <Fact>
+    Public Sub SecondStartBringsTheFirstForwardAndExits()
+        Dim lExe As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ObvaTra.exe")
+        Dim lStart = Function() Process.Start(New ProcessStartInfo("mono", """" & lExe & """") With {.UseShellExecute = False})
+        Using lFirst As Process = lStart()
+            Try
+                Threading.Thread.Sleep(6000)
+                Using lSecond As Process = lStart()
+                    Assert.True(lSecond.WaitForExit(20000))
+                End Using
+                Assert.False(lFirst.HasExited)
+            Finally
+                lFirst.Kill()
+            End Try
+        End Using
+    End Sub
+End Class

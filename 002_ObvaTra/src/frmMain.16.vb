@@ -47,8 +47,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function AlreadyRunning() As Boolean
         Dim lCurrent As Process = Process.GetCurrentProcess()
-        For Each lOther As Process In Process.GetProcessesByName(lCurrent.ProcessName)
-            If lOther.Id <> lCurrent.Id Then
+        For Each lOther As Process In Process.GetProcesses()
+            If lOther.Id <> lCurrent.Id AndAlso qboolIsInstanceOfProgram(lOther, lCurrent.ProcessName) Then
                 Dim lhWnd As IntPtr = lOther.MainWindowHandle
                 If IsIconic(lhWnd) Then
                     ShowWindowAsync(lhWnd, SW_RESTORE)
@@ -60,6 +60,21 @@ Partial Public Class frmMain
             End If
         Next
         Return False
+    End Function
+
+    ''' <summary>
+    ''' Under mono another instance runs as the runtime, with the program named in its command line.
+    ''' </summary>
+    Private Function qboolIsInstanceOfProgram(ByVal aProcess As Process, ByVal asProgramName As String) As Boolean
+        Try
+            If aProcess.ProcessName = asProgramName Then Return True
+            If Not aProcess.ProcessName.StartsWith("mono") Then Return False
+            Dim lsCmdLine As String = "/proc/" & aProcess.Id & "/cmdline"
+            Return IO.File.Exists(lsCmdLine) AndAlso IO.File.ReadAllText(lsCmdLine).Split(ChrW(0)).Any( _
+                Function(a) a.EndsWith(".exe") AndAlso IO.Path.GetFileNameWithoutExtension(a) = asProgramName)
+        Catch ex As Exception
+            Return False
+        End Try
     End Function
 
     ''' <summary>
