@@ -15,10 +15,10 @@ Public Class UiDriver
     Private iSeen As HashSet(Of Form)
     Private WithEvents iTimer As New Timer() With {.Interval = 50}
 
-    Public Sub New()
+    ''' <summary>Shows the main window, answering the dialogs that its start brings up.</summary>
+    Public Sub New(ParamArray aAnswers() As Action(Of Form))
         Form = New ObvaTra.frmMain()
-        Form.Show()
-        Application.DoEvents()
+        Run(Sub() Form.Show(), aAnswers)
     End Sub
 
     ''' <summary>Runs an action, answering each modal dialog in turn with the queued answers.</summary>
@@ -28,16 +28,29 @@ Public Class UiDriver
         Next
         iSeen = New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
         iTimer.Start()
-        aAction()
+        Try
+            aAction()
+            WaitFor(Function() iAnswers.Count = 0)
+        Finally
+            iTimer.Stop()
+        End Try
+    End Sub
+
+    ''' <summary>Lets the program run (its timers poll the shifter) until the condition holds.</summary>
+    Public Shared Sub WaitFor(ByVal aCondition As Func(Of Boolean), Optional ByVal aiMilliseconds As Integer = 10000)
+        Dim lUntil As DateTime = DateTime.Now.AddMilliseconds(aiMilliseconds)
         Application.DoEvents()
-        iTimer.Stop()
-        Assert.Empty(iAnswers)
+        Do Until aCondition()
+            Assert.True(DateTime.Now < lUntil, "The awaited condition did not come true in time.")
+            Threading.Thread.Sleep(10)
+            Application.DoEvents()
+        Loop
     End Sub
 
     Private Sub iTimer_Tick(sender As Object, e As EventArgs) Handles iTimer.Tick
         If iAnswers.Count = 0 Then Return
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If f.Visible AndAlso Not iSeen.Contains(f) Then
+            If f.Visible AndAlso f IsNot Form AndAlso Not iSeen.Contains(f) Then
                 iSeen.Add(f)
                 Dim lText As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 If lText IsNot Nothing Then Messages.Add(CStr(lText.GetValue(f)))
@@ -45,6 +58,18 @@ Public Class UiDriver
                 Return
             End If
         Next
+    End Sub
+
+    ''' <summary>A field of the form that the program keeps to itself.</summary>
+    Public Function Field(Of T)(ByVal asName As String) As T
+        Const FLAGS As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim lField As FieldInfo = GetType(ObvaTra.frmMain).GetField(asName, FLAGS)
+        Return CType(If(lField IsNot Nothing, lField.GetValue(Form), GetType(ObvaTra.frmMain).GetProperty(asName, FLAGS).GetValue(Form)), T)
+    End Function
+
+    ''' <summary>Runs the handler of a button that the program keeps hidden.</summary>
+    Public Sub ClickHidden(ByVal asHandler As String)
+        GetType(ObvaTra.frmMain).GetMethod(asHandler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {Nothing, EventArgs.Empty})
     End Sub
 
     Public Shared Function Press(ByVal asButtonText As String) As Action(Of Form)
@@ -69,6 +94,8 @@ Public Class UiDriver
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' frmMain does not dispose its timers itself: stop them so that they do not tick on.
+        Field(Of ComponentModel.IContainer)("components").Dispose()
         Form.Close()
         Form.Dispose()
         Application.DoEvents()

@@ -1,6 +1,7 @@
 ' Stand-in for HmHidV4.hmHidDevice, the USB HID library the program talks through. No registry
-' serves it. It stands for a machine with no shifter plugged in: nothing can communicate and every
-' write fails.
+' serves it. Behind it is the simulated shifter (SimulatedShifter.vb), plugged in while the
+' environment variable SHIFTER_STANDIN_DIR names an existing folder; without it no shifter is
+' attached, nothing can communicate and every write fails.
 Public Class hmHidDevice
     Public iboolLastWriteSucceeded As Boolean
     Public iboolLastReadSucceeded As Boolean
@@ -10,11 +11,12 @@ Public Class hmHidDevice
     Public Sub New(ByVal aui16VendorID As UInt16, ByVal aui16ProductID As UInt16)
         iui16VendorID = aui16VendorID
         iui16ProductID = aui16ProductID
+        SimulatedShifter.Sync()
     End Sub
 
     Public ReadOnly Property CanCommunicate() As Boolean
         Get
-            Return False
+            Return IsDevicePathNameOfDeviceWeAreSeeking(SimulatedShifter.DEVICE_PATH) AndAlso SimulatedShifter.OnBus
         End Get
     End Property
 
@@ -30,15 +32,20 @@ Public Class hmHidDevice
     Public Sub OnUsbDisconnected()
     End Sub
 
+    ' One request report, one reply report: as much of the shifter's 64-byte reply as the buffer holds.
     Public Sub Write(ByVal abaRequest() As Byte, ByVal abaReply() As Byte)
-        iboolLastWriteSucceeded = False
-        iboolLastReadSucceeded = False
+        iboolLastWriteSucceeded = CanCommunicate
+        iboolLastReadSucceeded = iboolLastWriteSucceeded
+        If Not iboolLastWriteSucceeded Then Return
+        Dim lbaAnswer() As Byte = SimulatedShifter.Answer(abaRequest)
+        Array.Copy(lbaAnswer, abaReply, Math.Min(lbaAnswer.Length, abaReply.Length))
     End Sub
 
     Public Sub WriteWithDelayBeforeRead(ByVal abaRequest() As Byte, ByVal abaReply() As Byte, ByVal aiDelayMilliseconds As Integer)
         Write(abaRequest, abaReply)
     End Sub
 
+    ' The shifter sends only in reply to a request, so no report is ever waiting.
     Public Function ReadWithTimeout(ByVal abaBuffer() As Byte, ByVal aiTimeoutMilliseconds As Integer) As Boolean
         iboolLastReadSucceeded = False
         Return False
