@@ -163,7 +163,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
     Public Function GetCRC32FromByteArray(ByRef aByteArray As Byte()) As UInt32
         'If this function is used, then process the entire
         'ui8aByteArray array.
-        GetCRC32FromByteArray = GetCRC32FromByteArray(aByteArray, 0, UBound(aByteArray))
+        GetCRC32FromByteArray = GetCRC32FromByteArray(aByteArray, 0, UBound(aByteArray) + 1)
     End Function
 
     ''' <summary>
