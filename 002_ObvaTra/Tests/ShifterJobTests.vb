@@ -10,6 +10,13 @@ Public Class ShifterJobTests
                                    ui.Field(Of Collections.Queue)("iDeviceCommandQueue").Count = 0)
     End Sub
 
+    ''' <summary>Puts events in the shifter's stored log and presses Load Shifter's Event Log.</summary>
+    Private Shared Sub LoadLog(ByVal sh As ShifterFolder, ByVal f As ObvaTra.frmMain, ByVal aType As Byte, ByVal aCount As Integer)
+        f.tcMainTabControl.SelectedTab = f.tabLog
+        File.WriteAllBytes(sh.Path("events.bin"), ShifterFolder.Events(aType, aCount))
+        f.btnLoadShiftersEventLog.PerformClick()
+    End Sub
+
     Private Shared Function StateOf(ByVal sh As ShifterFolder, ByVal asName As String) As String
         Return File.ReadAllLines(sh.Path("state.txt")).First(Function(l) l.StartsWith(asName & " ")).Split(" "c)(1)
     End Function
@@ -156,9 +163,7 @@ Public Class ShifterJobTests
         Using sh As New ShifterFolder(""), ui As New UiDriver()
             Dim f = ui.Form
             WaitConnected(ui)
-            f.tcMainTabControl.SelectedTab = f.tabLog
-            File.WriteAllBytes(sh.Path("events.bin"), ShifterFolder.Events(3, 10))
-            f.btnLoadShiftersEventLog.PerformClick()
+            LoadLog(sh, f, 3, 10)
             UiDriver.WaitFor(Function() f.btnLoadShiftersEventLog.Enabled)
             Assert.Equal("10", f.lblNumEvents.Text)
             Assert.Equal(10, ObvaTra.mdlEventLogProc.iStoredEventList.Count)
@@ -174,8 +179,7 @@ Public Class ShifterJobTests
             UiDriver.WaitFor(Function() File.ReadAllBytes(sh.Path("events.bin")).Length = 0)
             Assert.Equal("", f.rtxStoredEvents.Text)
 
-            File.WriteAllBytes(sh.Path("events.bin"), ShifterFolder.Events(4, 3000))
-            f.btnLoadShiftersEventLog.PerformClick()
+            LoadLog(sh, f, 4, 3000)
             UiDriver.WaitFor(Function() f.btnTerminateEventLoad.Visible AndAlso ui.Field(Of UInteger)("iui32NumberEventsLoadedThusFar") > 30)
             f.btnTerminateEventLoad.PerformClick()
             UiDriver.WaitFor(Function() f.btnLoadShiftersEventLog.Enabled)
@@ -271,9 +275,7 @@ Public Class ShifterJobTests
         Using sh As New ShifterFolder(""), ui As New UiDriver()
             Dim f = ui.Form
             WaitConnected(ui)
-            f.tcMainTabControl.SelectedTab = f.tabLog
-            File.WriteAllBytes(sh.Path("events.bin"), ShifterFolder.Events(3, 12))
-            f.btnLoadShiftersEventLog.PerformClick()
+            LoadLog(sh, f, 3, 12)
             UiDriver.WaitFor(Function() f.btnLoadShiftersEventLog.Enabled)
             Assert.Equal(12, ObvaTra.mdlEventLogProc.iStoredEventList.Count)
             Assert.Equal(ui.Field(Of UInteger)("iui32OriginalGetDataTimerInterval"), CUInt(f.tmrGetGpShifterData.Interval))
@@ -288,9 +290,7 @@ Public Class ShifterJobTests
         Using sh As New ShifterFolder(""), ui As New UiDriver()
             Dim f = ui.Form
             WaitConnected(ui)
-            f.tcMainTabControl.SelectedTab = f.tabLog
-            File.WriteAllBytes(sh.Path("events.bin"), ShifterFolder.Events(3, 3000))
-            f.btnLoadShiftersEventLog.PerformClick()
+            LoadLog(sh, f, 3, 3000)
             UiDriver.WaitFor(Function() ui.Field(Of UInteger)("iui32NumberEventsLoadedThusFar") > 30)
             Directory.Move(sh.Dir, sh.Dir & ".away")
             UiDriver.WaitFor(Function() f.rtxStoredEvents.Text = "USB connection with device severed.  Load aborted.")
