@@ -112,7 +112,11 @@ Friend NotInheritable Class SimulatedShifter
         Dim lhWindow As IntPtr = StandIn_RegisteredWindow()
         Dim lControl As Control = Control.FromHandle(lhWindow)
         If lControl Is Nothing OrElse lControl.IsDisposed Then Return
-        lControl.BeginInvoke(New MethodInvoker(Sub() Deliver(lControl, lhWindow, aiEvent)))
+        Try
+            lControl.BeginInvoke(New MethodInvoker(Sub() Deliver(lControl, lhWindow, aiEvent)))
+        Catch ex As InvalidOperationException
+            ' The window was closed meanwhile: nobody is left to notify.
+        End Try
     End Sub
 
     Private Shared Sub Deliver(ByVal aControl As Control, ByVal ahWindow As IntPtr, ByVal aiEvent As Integer)
