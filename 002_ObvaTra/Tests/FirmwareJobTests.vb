@@ -107,6 +107,7 @@ Public Class FirmwareJobTests
                 UiDriver.WaitFor(Function() Log(ui).Contains("Requesting Boot Loader await pending firmware update."))
                 Assert.Contains("Requesting DalteRex GP Application give control to Boot Loader.", Log(ui))
                 Assert.False(ui.Form.btnReadConfig.Enabled)
+                Assert.Contains("boot_loader 1", File.ReadAllText(sh.Path("state.txt")))
             End Using
             Using ui As New UiDriver()
                 WaitForApplication(ui, "2.3R")

@@ -139,7 +139,7 @@ Public Class ShifterJobTests
             f.tcMainTabControl.SelectedTab = f.tabGears
             f.btnReLearnRatios.PerformClick()
             UiDriver.WaitFor(Function() f.lblRatioLearningPhase.Text = "1")
-            Assert.Equal("Measuring Noise in Data", f.lblLearningPhaseMessage.Text)
+            Assert.Equal("0% done with phase 1.", f.lblLearningPhaseMessage.Text)
 
             f.updGearCount.Value = 4
             f.btnWriteConfig.PerformClick()
@@ -151,9 +151,11 @@ Public Class ShifterJobTests
             Assert.NotEqual(4D, f.updGearCount.Value)
 
             File.WriteAllBytes(sh.Path("events.bin"), ShifterFolder.Events(3, 5))
+            File.WriteAllBytes(sh.Path("config.bin"), Enumerable.Repeat(CByte(1), 256).ToArray())
             ui.Run(Sub() ui.ClickHidden("btnHardFactoryReset_Click"), UiDriver.Press("Yes"))
             UiDriver.WaitFor(Function() f.lblLifetimeShiftCount.Text = "0" AndAlso f.tmrGetGpShifterData.Enabled)
             Assert.Empty(File.ReadAllBytes(sh.Path("events.bin")))
+            Assert.All(File.ReadAllBytes(sh.Path("config.bin")), Sub(b) Assert.Equal(0, b))
             Assert.Equal("0", StateOf(sh, "session"))
         End Using
     End Sub
@@ -163,16 +165,22 @@ Public Class ShifterJobTests
         Using sh As New ShifterFolder(""), ui As New UiDriver()
             Dim f = ui.Form
             WaitConnected(ui)
-            LoadLog(sh, f, 3, 10)
+            ' A shift from 2nd gear with an HMSS finish of 50 ms, then nine other events.
+            f.tcMainTabControl.SelectedTab = f.tabLog
+            File.WriteAllBytes(sh.Path("events.bin"), Words(&H3020000UI, 0, &H2D00320AUI, 10, &H4030000UI, 20).Concat(ShifterFolder.Events(3, 7)).ToArray())
+            f.btnLoadShiftersEventLog.PerformClick()
             UiDriver.WaitFor(Function() f.btnLoadShiftersEventLog.Enabled)
             Assert.Equal("10", f.lblNumEvents.Text)
             Assert.Equal(10, ObvaTra.mdlEventLogProc.iStoredEventList.Count)
             Assert.Contains("Shift Start", f.rtxStoredEvents.Text)
+            Assert.Contains("HMSS Shift Tabulation by Gear:", f.rtxStoredEvents.Text)
+            Assert.Matches("2-3 +050 ms +050 ms +050 ms +0*1", f.rtxStoredEvents.Text)
             Assert.False(f.prgStoredEventsLoadingProgressBar.Visible)
 
             Dim lText As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
             ui.Run(Sub() f.mnuFile_SaveEventLog.PerformClick(), UiDriver.ChooseFile(lText), UiDriver.Press("No"))
             Assert.Equal(f.rtxStoredEvents.Lines, File.ReadAllLines(lText))
+            Assert.Equal(80, File.ReadAllBytes(sh.Path("events.bin")).Length)
             Dim lRtf As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".rtf")
             ui.Run(Sub() f.mnuFile_SaveEventLogAsRTF.PerformClick(), UiDriver.ChooseFile(lRtf), UiDriver.Press("Yes"), UiDriver.Press("Yes"))
             Assert.StartsWith("{\rtf", File.ReadAllText(lRtf))

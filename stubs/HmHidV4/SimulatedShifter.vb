@@ -39,7 +39,7 @@ Friend NotInheritable Class SimulatedShifter
     Private Shared iboolOnBus As Boolean
     Private Shared idtAwayUntil As DateTime       ' a restart keeps the shifter off the bus until then
     Private Shared iboolBootLoader As Boolean
-    Private Shared iboolBootLoaderAfterRestart As Boolean
+    Private Shared iboolRestarting As Boolean
     ' What one connection holds: events to report, the reported counts, the stored log download,
     ' the statistics text being sent, the page frame being received.
     Private Shared iPending As New Queue(Of Byte())
@@ -67,29 +67,34 @@ Friend NotInheritable Class SimulatedShifter
     Public Shared ReadOnly Property OnBus() As Boolean
         Get
             SyncLock iLock
-                Return iboolOnBus AndAlso DateTime.Now >= idtAwayUntil AndAlso Directory.Exists(isFolder)
+                Return iboolOnBus AndAlso Not iboolRestarting AndAlso DateTime.Now >= idtAwayUntil AndAlso Directory.Exists(isFolder)
             End SyncLock
         End Get
     End Property
 
     ' The folder appearing or going is a plug or unplug and is notified; another folder named in
-    ' SHIFTER_STANDIN_DIR is another shifter, taken in silently.
+    ' SHIFTER_STANDIN_DIR is another shifter, taken in silently. A restart is seen as a removal
+    ' first, however late this runs, and then as an arrival.
     Private Shared Sub Watch(ByVal aboolNotify As Boolean)
         SyncLock iLock
             Dim lsFolder As String = Environment.GetEnvironmentVariable("SHIFTER_STANDIN_DIR")
             Dim lboolOnBus As Boolean = Not String.IsNullOrEmpty(lsFolder) AndAlso Directory.Exists(lsFolder) AndAlso _
-                                        DateTime.Now >= idtAwayUntil
+                                        DateTime.Now >= idtAwayUntil AndAlso Not (iboolRestarting And iboolOnBus)
             Dim lboolSameShifter As Boolean = lsFolder = isWatchedFolder
-            isWatchedFolder = lsFolder
             If lboolOnBus = iboolOnBus AndAlso lboolSameShifter Then Return
+            Try
+                ' The shifter runs its boot loader when told so before its restart, or with no application.
+                If lboolOnBus Then iboolBootLoader = StateValue(ReadState(lsFolder), "boot_loader", 0) <> 0 OrElse Not ApplicationPresent(lsFolder)
+            Catch ex As IOException
+                Return
+            End Try
+            isWatchedFolder = lsFolder
             aboolNotify = aboolNotify And lboolSameShifter
             If iboolOnBus And aboolNotify Then Notify(DBT_DEVICEREMOVECOMPLETE)
             iboolOnBus = lboolOnBus
+            iboolRestarting = False
             If lboolOnBus Then
-                If idtAwayUntil = Nothing OrElse Not lboolSameShifter Then iboolBootLoaderAfterRestart = Not ApplicationPresent(lsFolder)
                 isFolder = lsFolder
-                iboolBootLoader = iboolBootLoaderAfterRestart
-                idtAwayUntil = Nothing
                 iPending.Clear()
                 iSent.Clear()
                 iiDownload = -1
@@ -103,7 +108,8 @@ Friend NotInheritable Class SimulatedShifter
 
     ''' <summary>The shifter drops off the bus and comes back, running its boot loader or not.</summary>
     Private Shared Sub Restart(ByVal aboolBootLoader As Boolean)
-        iboolBootLoaderAfterRestart = aboolBootLoader
+        SetState({"boot_loader"}, If(aboolBootLoader, 1, 0))
+        iboolRestarting = True
         idtAwayUntil = DateTime.Now.AddMilliseconds(AWAY_MILLISECONDS)
     End Sub
 
@@ -209,7 +215,7 @@ Friend NotInheritable Class SimulatedShifter
                 idtCountsSince = DateTime.Now
             Case &H34
                 SetState({"learning_phase"}, 1)
-                iPending.Enqueue(EventSlot(30, 0))
+                iPending.Enqueue(EventSlot(35, 1))
             Case &H35
                 SetState({"service_run_time"}, 0)
             Case &H36
@@ -219,6 +225,8 @@ Friend NotInheritable Class SimulatedShifter
             Case &H42
                 Restart(True)
         End Select
+        ' What hands over or restarts gets an empty report, which is not the boot loader's 1, 0.
+        If q(0) = &H41 Or q(0) = &H42 Or q(0) = &H46 Then Return
         Dim lState As Dictionary(Of String, Long) = ReadState()
 
         ' Every report carries what the shifter measures now.
@@ -276,7 +284,7 @@ Friend NotInheritable Class SimulatedShifter
                 End If
                 r(7) = CByte(r(7) + 8)
             Loop
-            If liTaken > 0 Then WriteFile("realtime.bin", lbaRealTime.Skip(liTaken).ToArray())
+            If liTaken > 0 Then WriteFile("realtime.bin", ReadFile("realtime.bin", 0, 0).Skip(liTaken).ToArray())
         End If
     End Sub
 
@@ -406,9 +414,9 @@ Friend NotInheritable Class SimulatedShifter
     End Sub
 
     ' "name value" lines; values are decimal, or hexadecimal after 0x.
-    Private Shared Function ReadState() As Dictionary(Of String, Long)
+    Private Shared Function ReadState(Optional ByVal asFolder As String = Nothing) As Dictionary(Of String, Long)
         Dim lState As New Dictionary(Of String, Long)(StringComparer.OrdinalIgnoreCase)
-        Dim lsPath As String = Path.Combine(isFolder, "state.txt")
+        Dim lsPath As String = Path.Combine(If(asFolder, isFolder), "state.txt")
         If Not File.Exists(lsPath) Then Return lState
         For Each lsLine As String In File.ReadAllLines(lsPath)
             Dim lsaWords() As String = lsLine.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)

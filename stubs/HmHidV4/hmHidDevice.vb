@@ -37,8 +37,14 @@ Public Class hmHidDevice
         iboolLastWriteSucceeded = CanCommunicate
         iboolLastReadSucceeded = iboolLastWriteSucceeded
         If Not iboolLastWriteSucceeded Then Return
-        Dim lbaAnswer() As Byte = SimulatedShifter.Answer(abaRequest)
-        Array.Copy(lbaAnswer, abaReply, Math.Min(lbaAnswer.Length, abaReply.Length))
+        Try
+            Dim lbaAnswer() As Byte = SimulatedShifter.Answer(abaRequest)
+            Array.Copy(lbaAnswer, abaReply, Math.Min(lbaAnswer.Length, abaReply.Length))
+        Catch ex As IO.IOException
+            ' The shifter's folder went while it answered: the device is gone.
+            iboolLastWriteSucceeded = False
+            iboolLastReadSucceeded = False
+        End Try
     End Sub
 
     Public Sub WriteWithDelayBeforeRead(ByVal abaRequest() As Byte, ByVal abaReply() As Byte, ByVal aiDelayMilliseconds As Integer)
