@@ -42,7 +42,7 @@ Friend NotInheritable Class SimulatedShifter
     Private Shared iboolRestarting As Boolean
     ' What one connection holds: events to report, the reported counts, the stored log download,
     ' the statistics text being sent, the page frame being received.
-    Private Shared iPending As New Queue(Of Byte())
+    Private Shared iPending As New List(Of Byte())
     Private Shared iSent As New Dictionary(Of Byte, Long)
     Private Shared iiDownload As Integer = -1
     Private Shared ibaText() As Byte
@@ -169,22 +169,22 @@ Friend NotInheritable Class SimulatedShifter
 
 #Region " The application "
     Private Shared Sub AnswerAsApplication(ByVal q() As Byte, ByVal r() As Byte)
-        Dim lbaConfig() As Byte = ReadFile("config.bin", 256, 0)
         Dim liPart As Integer = -1
 
         Select Case q(0)
             Case &H30
-                Dim lbaFlash() As Byte = ReadFile("flash.bin", FLASH_SIZE, &HFF)
-                iPending.Enqueue(EventSlot(118, BitConverter.ToUInt32(lbaFlash, INFO_OFFSET + 4)))
-                iPending.Enqueue(EventSlot(39, BitConverter.ToUInt32(lbaFlash, INFO_OFFSET + 8)))
+                iPending.Add(EventSlot(118, InfoWord(1)))
+                iPending.Add(EventSlot(39, InfoWord(2)))
                 iSent.Clear()
             Case &H38, &H39, &H47, &H49
                 liPart = Array.IndexOf(New Byte() {&H38, &H39, &H47, &H49}, q(0))
-            Case &H3A, &H3B, &H48, &H4A
-                Array.Copy(q, 0, lbaConfig, 64 * Array.IndexOf(New Byte() {&H3A, &H3B, &H48, &H4A}, q(0)), 64)
-                WriteFile("config.bin", lbaConfig)
-            Case &H4C
-                Array.Copy(q, 9, lbaConfig, 128 + 60, 3)
+            Case &H3A, &H3B, &H48, &H4A, &H4C
+                Dim lbaConfig() As Byte = ReadFile("config.bin", 256, 0)
+                If q(0) = &H4C Then
+                    Array.Copy(q, 9, lbaConfig, 128 + 60, 3)
+                Else
+                    Array.Copy(q, 0, lbaConfig, 64 * Array.IndexOf(New Byte() {&H3A, &H3B, &H48, &H4A}, q(0)), 64)
+                End If
                 WriteFile("config.bin", lbaConfig)
             Case &H3C
                 WriteFile("config.bin", New Byte(255) {})
@@ -195,12 +195,7 @@ Friend NotInheritable Class SimulatedShifter
                 Restart(False)
             Case &H3E
                 Dim liCount As Integer = ReadFile("events.bin", 0, 0).Length \ 8
-                Dim lbaOthers As Byte()() = iPending.ToArray()
-                iPending.Clear()
-                iPending.Enqueue(EventSlot(40, CUInt(liCount)))
-                For Each lba As Byte() In lbaOthers
-                    iPending.Enqueue(lba)
-                Next
+                iPending.Insert(0, EventSlot(40, CUInt(liCount)))
                 iiDownload = 0
             Case &H1B
                 iiDownload = -1
@@ -215,7 +210,7 @@ Friend NotInheritable Class SimulatedShifter
                 idtCountsSince = DateTime.Now
             Case &H34
                 SetState({"learning_phase"}, 1)
-                iPending.Enqueue(EventSlot(35, 1))
+                iPending.Add(EventSlot(35, 1))
             Case &H35
                 SetState({"service_run_time"}, 0)
             Case &H36
@@ -242,7 +237,7 @@ Friend NotInheritable Class SimulatedShifter
             Dim li64Value As Long = StateValue(lState, isaCounts(i), 0)
             If Not iSent.ContainsKey(ibaCountEvents(i)) OrElse iSent(ibaCountEvents(i)) <> li64Value Then
                 iSent(ibaCountEvents(i)) = li64Value
-                iPending.Enqueue(EventSlot(ibaCountEvents(i), CUInt(li64Value And &HFFFFFF)))
+                iPending.Add(EventSlot(ibaCountEvents(i), CUInt(li64Value And &HFFFFFF)))
             End If
         Next
 
@@ -250,9 +245,9 @@ Friend NotInheritable Class SimulatedShifter
             ' Type 3: a configuration part; part 1 carries the firmware's major and minor version.
             r(7) = &HC0 Or 56
             r(8) = CByte(liPart)
-            Array.Copy(lbaConfig, 64 * liPart + 9, r, 9, 55)
+            Array.Copy(ReadFile("config.bin", 256, 0), 64 * liPart + 9, r, 9, 55)
             If liPart = 0 Then
-                Dim lui32Version As UInt32 = BitConverter.ToUInt32(ReadFile("flash.bin", FLASH_SIZE, &HFF), INFO_OFFSET + 8)
+                Dim lui32Version As UInt32 = InfoWord(2)
                 r(15) = CByte((lui32Version >> 16) And &HFF)
                 r(16) = CByte((lui32Version >> 8) And &HFF)
             End If
@@ -277,7 +272,8 @@ Friend NotInheritable Class SimulatedShifter
             Dim liTaken As Integer = 0
             Do While iPending.Count + (lbaRealTime.Length - liTaken) \ 8 > 0 And r(7) < 56
                 If iPending.Count > 0 Then
-                    iPending.Dequeue().CopyTo(r, 8 + r(7))
+                    iPending(0).CopyTo(r, 8 + r(7))
+                    iPending.RemoveAt(0)
                 Else
                     Array.Copy(lbaRealTime, liTaken, r, 8 + r(7), 8)
                     liTaken += 8
@@ -376,12 +372,13 @@ Friend NotInheritable Class SimulatedShifter
 
     ''' <summary>An application is there when the firmware type word is neither erased nor the boot loader's 0.</summary>
     Private Shared Function ApplicationPresent(ByVal asFolder As String) As Boolean
-        Dim lsPath As String = Path.Combine(asFolder, "flash.bin")
-        If Not File.Exists(lsPath) Then Return False
-        Dim lbaFlash() As Byte = File.ReadAllBytes(lsPath)
-        If lbaFlash.Length < INFO_OFFSET + 8 Then Return False
-        Dim lui32Type As UInt32 = BitConverter.ToUInt32(lbaFlash, INFO_OFFSET + 4)
+        Dim lui32Type As UInt32 = InfoWord(1, asFolder)
         Return lui32Type <> &HFFFFFFFFUI And lui32Type <> 0
+    End Function
+
+    ''' <summary>A word of the firmware info block: 0 target device, 1 firmware type, 2 version.</summary>
+    Private Shared Function InfoWord(ByVal aiWord As Integer, Optional ByVal asFolder As String = Nothing) As UInt32
+        Return BitConverter.ToUInt32(ReadFile("flash.bin", FLASH_SIZE, &HFF, asFolder), INFO_OFFSET + 4 * aiWord)
     End Function
 
     ''' <summary>The usual reflected CRC-32 (polynomial &amp;HEDB88320).</summary>
@@ -398,8 +395,8 @@ Friend NotInheritable Class SimulatedShifter
 #End Region
 
 #Region " The folder "
-    Private Shared Function ReadFile(ByVal asName As String, ByVal aiSize As Integer, ByVal abFill As Byte) As Byte()
-        Dim lsPath As String = Path.Combine(isFolder, asName)
+    Private Shared Function ReadFile(ByVal asName As String, ByVal aiSize As Integer, ByVal abFill As Byte, Optional ByVal asFolder As String = Nothing) As Byte()
+        Dim lsPath As String = Path.Combine(If(asFolder, isFolder), asName)
         Dim lbaFile() As Byte = If(File.Exists(lsPath), File.ReadAllBytes(lsPath), New Byte() {})
         If aiSize = 0 Then Return lbaFile
         Dim lba(aiSize - 1) As Byte
