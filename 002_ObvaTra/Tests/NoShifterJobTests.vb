@@ -49,7 +49,14 @@ Public Class NoShifterJobTests
             f.chkShiftBlipCommon_NoShiftOrBlipBelow_Enable.Checked = True
             Assert.True(f.rbShiftBlipCommon_NoShiftOrBlipBelow_ValueType_SpeedHz.Checked)
             Assert.False(f.rbShiftBlipCommon_NoShiftOrBlipBelow_ValueType_RPM.Enabled)
-            Assert.Equal(2000D, f.updShiftBlipCommon_NoShiftOrBlipBelow_Value.Value)
+            Dim lBelow = f.updShiftBlipCommon_NoShiftOrBlipBelow_Value
+            Assert.Equal(50D, lBelow.Value)
+            ' RPM and wheel speed in Hz each have their own range.
+            f.chkInput_RpmConnected.Checked = True
+            f.rbShiftBlipCommon_NoShiftOrBlipBelow_ValueType_RPM.Checked = True
+            Assert.Equal({1500D, 5000D, 100D, 2000D}, {lBelow.Minimum, lBelow.Maximum, lBelow.Increment, lBelow.Value})
+            f.rbShiftBlipCommon_NoShiftOrBlipBelow_ValueType_SpeedHz.Checked = True
+            Assert.Equal({10D, 500D, 10D, 50D}, {lBelow.Minimum, lBelow.Maximum, lBelow.Increment, lBelow.Value})
 
             ' Output 2 set to CAN data enables the CAN groups; Moto2 forces its settings.
             Assert.False(f.gbxCanData_Mode.Enabled)
@@ -84,6 +91,9 @@ Public Class NoShifterJobTests
         Using ui As New UiDriver()
             ui.Form.updGearCount.Value = 5
             ui.Form.updCommonShiftTriggerForce.Value = 9
+            ui.Form.chkShiftBlipCommon_NoShiftOrBlipBelow_Enable.Checked = True
+            ui.Form.rbShiftBlipCommon_NoShiftOrBlipBelow_ValueType_SpeedHz.Checked = True
+            ui.Form.updShiftBlipCommon_NoShiftOrBlipBelow_Value.Value = 120
             ui.Run(Sub() ui.Form.mnuFile_SaveConfigFile.PerformClick(), UiDriver.ChooseFile(lPath))
         End Using
         Dim lBytes = IO.File.ReadAllBytes(lPath)
@@ -94,6 +104,7 @@ Public Class NoShifterJobTests
             ui.Run(Sub() ui.Form.mnuFile_OpenConfigFile.PerformClick(), UiDriver.ChooseFile(lPath))
             Assert.Equal(5D, ui.Form.updGearCount.Value)
             Assert.Equal(9D, ui.Form.updShiftForce12.Value)
+            Assert.Equal(120D, ui.Form.updShiftBlipCommon_NoShiftOrBlipBelow_Value.Value)
         End Using
     End Sub
 

@@ -175,6 +175,10 @@ Public Class ShifterJobTests
             Assert.Contains("Shift Start", f.rtxStoredEvents.Text)
             Assert.Contains("HMSS Shift Tabulation by Gear:", f.rtxStoredEvents.Text)
             Assert.Matches("2-3 +050 ms +050 ms +050 ms +0*1", f.rtxStoredEvents.Text)
+            ' A banner and the event after it stand on lines of their own.
+            Dim lBanner As Integer = Array.FindIndex(f.rtxStoredEvents.Lines, Function(l) l.StartsWith("****** Shift Initiated 2nd Gear"))
+            Assert.Matches("\)\*+$", f.rtxStoredEvents.Lines(lBanner))
+            Assert.StartsWith("[S0] E1 [00:00:00.000] Shift Start", f.rtxStoredEvents.Lines(lBanner + 1))
             Assert.False(f.prgStoredEventsLoadingProgressBar.Visible)
 
             Dim lText As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
@@ -255,6 +259,11 @@ Public Class ShifterJobTests
                    End Sub)
             Assert.True(f.chkRPM_RpmLimitLocked.Checked)
             Assert.False(f.updRPM_RpmLimit.Enabled)
+            ' Loading the log leaves the clearing of the shifter's log locked.
+            LoadLog(sh, f, 3, 12)
+            UiDriver.WaitFor(Function() f.btnLoadShiftersEventLog.Enabled)
+            Assert.True(f.chkLog_ClearShiftersEventLogLocked.Checked)
+            Assert.False(f.btnLog_ClearShiftersEventLog.Enabled)
         End Using
     End Sub
 

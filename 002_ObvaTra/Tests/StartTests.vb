@@ -20,10 +20,11 @@ Public Class SecondStartTests
                 Threading.Thread.Sleep(6000)
                 Using lSecond As Process = lStart()
                     Assert.True(lSecond.WaitForExit(20000))
+                    Assert.Equal(0, lSecond.ExitCode)
                 End Using
                 Assert.False(lFirst.HasExited)
             Finally
-                lFirst.Kill()
+                If Not lFirst.HasExited Then lFirst.Kill()
             End Try
         End Using
     End Sub

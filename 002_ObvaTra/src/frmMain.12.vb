@@ -307,7 +307,7 @@ Partial Public Class frmMain
     Me.rtxStoredEvents.ScrollBars = scrollbarmode
 
     btnLoadShiftersEventLog.Enabled = True
-    btnLog_ClearShiftersEventLog.Enabled = True
+    btnLog_ClearShiftersEventLog.Enabled = Not (qboolAttachedApplicationFirmwareIsRLTypeAndShouldBeRLRestricted() And chkLog_ClearShiftersEventLogLocked.Checked)
     ' Clearing the displayed log is offered only when an event list actually exists.
     If IsNothing(iStoredEventList) Then
       btnClearDisplayedLog.Enabled = False

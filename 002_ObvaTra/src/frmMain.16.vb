@@ -27,15 +27,16 @@ Partial Public Class frmMain
         iui16UsbDeviceVendorID = &H0
         iui16UsbDeviceProductID = &H180
 
-        ' The designer's range for the no-shift-below value, used for RPM and for speed in Hz.
+        ' The no-shift-below ranges: the designer's for RPM; for wheel speed in Hz about 6 to 300 km/h,
+        ' default about 30 km/h (100 Hz is about 59 km/h, frmMain.5.vb).
         iui16NoActionBelowValue_MinRpmValue = 1500
         iui16NoActionBelowValue_MaxRpmValue = 5000
         iui16NoActionBelowValue_RpmIncrement = 100
         iui16NoActionBelowValue_DefaultRpmValue = 2000
-        iui16NoActionBelowValue_MinSpeedHzValue = 1500
-        iui16NoActionBelowValue_MaxSpeedHzValue = 5000
-        iui16NoActionBelowValue_SpeedHzIncrement = 100
-        iui16NoActionBelowValue_DefaultSpeedHzValue = 2000
+        iui16NoActionBelowValue_MinSpeedHzValue = 10
+        iui16NoActionBelowValue_MaxSpeedHzValue = 500
+        iui16NoActionBelowValue_SpeedHzIncrement = 10
+        iui16NoActionBelowValue_DefaultSpeedHzValue = 50
 
         ' No passwords ship with this tool, so qboolIsAuthorizedToUnlock refuses every unlock.
         isaPasswordArray = New String() {}

@@ -2213,10 +2213,11 @@ Module mdlEventLogProc
                         sEventLine.Append(" ")
                         colorCurrent = aEvent.iclrColor
                     End If
-                    If aEvent.isDisplayLine.Contains(vbCrLf) = True Then
-                        ' Each embedded CRLF becomes an RTF paragraph break. Display text is
-                        ' copied raw, so any backslash or brace in it is read as RTF markup.
-                        sEventLine.Append(aEvent.isDisplayLine.Replace(vbCrLf, strCarriageReturn))
+                    If aEvent.isDisplayLine.Contains(vbLf) = True Then
+                        ' Each embedded line end (CRLF, or LF alone as under mono) becomes an RTF
+                        ' paragraph break. Display text is copied raw, so any backslash or brace in
+                        ' it is read as RTF markup.
+                        sEventLine.Append(aEvent.isDisplayLine.Replace(vbCrLf, vbLf).Replace(vbLf, strCarriageReturn))
                     Else
                         sEventLine.Append(aEvent.isDisplayLine)
                     End If
