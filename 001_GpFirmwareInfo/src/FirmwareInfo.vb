@@ -35,6 +35,7 @@ Public Class FirmwareInfo
         ' Zero decodes to 2012/01/01 00:00 and reads back as 0, so ToStringWithTimestamp leaves it
         ' out.
         Me.iFirmwareTimestamp = New FirmwareTimestamp(CUInt(0))
+        Me.iFirmwareBuildNumber = New FirmwareBuildNumber(CUInt(0))
     End Sub
     Public Sub Initialize(ByVal aui32TargetDevice As UInt32, ByVal aui32FirmwareType As UInt32, _
                             ByVal aui32FirmwareVersionInfo As UInt32, ByVal aui32FirmwareTimestamp As UInt32, _
