@@ -64,7 +64,7 @@ Public Class GpShiftStatistics
   Public Sub NoteShiftCompletion(ByVal auiEventNo As UInteger, ByVal aboolWasHmssCompletion As Boolean, ByVal aboolWasHmssAnalog As Boolean, ByVal auiHmssShiftDuration As UInteger)
     ' A gear outside the table is left out of every seamless count, but the event numbers below
     ' are still updated.
-    If iuiInitiatingGear <= iuiaBreakdownOfHmssShiftCounts.GetUpperBound(0) Then
+    If aboolWasHmssCompletion AndAlso iuiInitiatingGear <= iuiaBreakdownOfHmssShiftCounts.GetUpperBound(0) Then
       iuiHmssShiftCount += 1
       iuiaHmssShiftCountsByGear(iuiInitiatingGear) += 1
       If aboolWasHmssAnalog Then
