@@ -552,7 +552,7 @@ Partial Public Class frmMain
             ' exception; the next check replaces it.
             fAveHmssMinKillTime /= iuVisibleHmssMinimumKillTimeCount
             If iuVisibleHmssMinimumKillTimeCount = 0 Then
-                fAveHmssMinKillTime = Me.updShiftForce34.Value
+                fAveHmssMinKillTime = CSng(Me.updCommonHmssMinimumKillTime.Value)
             End If
         End If
 
