@@ -196,7 +196,11 @@ Partial Public Class frmMain
 
   Private Sub btnCanData_DataToTransmit_FormatTerms_Click(sender As System.Object, e As System.EventArgs) Handles btnCanData_DataToTransmit_FormatTerms.Click
     ' The table opens modeless and is owned by this form.
-    frmCanIdsTable.Show(Me)
+    If frmCanIdsTable.Visible Then
+      frmCanIdsTable.Activate()
+    Else
+      frmCanIdsTable.Show(Me)
+    End If
   End Sub
 
 
@@ -429,9 +433,11 @@ Partial Public Class frmMain
           sResultsText.Clear()
           iCrLocation = sTextInControlWithExtension.IndexOf("\"c, 0)
           iNextCrLocation = sTextInControlWithExtension.IndexOf("\"c, iCrLocation + 1)
-          ' When the path holds no backslash, both indexes are -1. Stopping here keeps the loop
-          ' from running forever on text it cannot shorten.
-          If iCrLocation = iNextCrLocation Then
+          ' A separator that directly follows an earlier "..." belongs to it, so the search moves past it.
+          If sTextInControlWithExtension.Substring(iCrLocation + 1).StartsWith("...\") Then iNextCrLocation = sTextInControlWithExtension.IndexOf("\"c, iNextCrLocation + 1)
+          ' When the path holds no backslash, both indexes are -1, and with one left the second
+          ' is -1. Stopping here keeps the loop from running forever on text it cannot shorten.
+          If iCrLocation = iNextCrLocation OrElse iNextCrLocation = -1 Then
             ' Failsafe mechanism - should never take place, but just in case... can't have the
             '  two seps being the same...
             Exit Do
@@ -441,10 +447,11 @@ Partial Public Class frmMain
           ' C:\...\b\c.hex.
           sResultsText.Append(sTextInControlWithExtension.Substring(0, iCrLocation + 1))
           sResultsText.Append("...")
-          sResultsText.Append(sTextInControlWithExtension.Substring((iNextCrLocation + 1)))
+          sResultsText.Append(sTextInControlWithExtension.Substring(iNextCrLocation))
           sTextInControlWithExtension = sResultsText.ToString()
           sfSizeOfsTextInControlWithoutExtension = g.MeasureString(sTextInControlWithExtension, lblHexFilePath.Font)
         Loop
+        g.Dispose()
 
         lblHexFilePath.Text = sTextInControlWithExtension
       Else
