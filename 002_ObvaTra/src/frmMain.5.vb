@@ -760,9 +760,9 @@ Partial Public Class frmMain
 
                 'Extract only the sentence part of the incoming packet and add to the current text building operation...
                 If ui8MixedCharactersChecksum32Bytes > 0 Then
-                    ' Only whether the count is nonzero matters here. The text taken is everything
-                    ' decoded after the first eight characters of the whole buffer.
-                    isRetrievedString = System.Text.Encoding.UTF8.GetString(abaResultArray).Substring(8)
+                    ' The text taken is the count of payload bytes starting at byte 8, decoded
+                    ' without the header bytes.
+                    isRetrievedString = System.Text.Encoding.UTF8.GetString(abaResultArray, 8, ui8MixedCharactersChecksum32Bytes)
                     isbRunTimeStatsStringBuilder.Append(isRetrievedString)
                 End If
 
