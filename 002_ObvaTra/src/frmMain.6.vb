@@ -343,9 +343,9 @@ Partial Public Class frmMain
         ' These resets run after B(9) and the blip force bytes are already built, so they change
         ' the stored settings and show up in later packets, not this one.
         If iboolFirmwareTypeIsRpmLimitingType Then
-            For Each blipCriterion As structDeviceOpCriterion In iShifterConfigData.iaBlipCriteria
-                blipCriterion.ifForceInKilograms = 10
-            Next blipCriterion
+            For intJ As UInteger = 0 To 7
+                iShifterConfigData.iaBlipCriteria(intJ).ifForceInKilograms = 10
+            Next intJ
             iShifterConfigData.iFailsafeSettings.iboolUnexpectedReset = False
             iShifterConfigData.iFailsafeSettings.iboolTooManyShifts = False
             iShifterConfigData.iFailsafeSettings.iboolTooManyBlips = False
