@@ -82,7 +82,7 @@ Partial Public Class frmMain
         ui32VectorNumber = auiEventNumber \ 32
         aui32BitPosition = auiEventNumber Mod 32
         ui32Vector = iShifterConfigData.iui32aCanEventSelectionBitVector(ui32VectorNumber)
-        iShifterConfigData.iui32aCanEventSelectionBitVector(ui32VectorNumber) = ui32Vector Or (1 << aui32BitPosition)
+        iShifterConfigData.iui32aCanEventSelectionBitVector(ui32VectorNumber) = ui32Vector Or (CType(1, UInt32) << aui32BitPosition)
 
     End Sub
 
