@@ -419,7 +419,9 @@ Partial Public Class frmMain
 
         End Select
 
-        updCanBaseIdentifier.Value = iShifterConfigData.iui32CanBaseIdentifier
+        If updCanBaseIdentifier.Minimum <= iShifterConfigData.iui32CanBaseIdentifier And updCanBaseIdentifier.Maximum >= iShifterConfigData.iui32CanBaseIdentifier Then
+            updCanBaseIdentifier.Value = iShifterConfigData.iui32CanBaseIdentifier
+        End If
         Call RecursivelyPopulateCanDataCheckboxesFromTabControl(tcCanDataTabControl)
         ' This reads a checkbox set by the call above, so the two calls must stay in this order.
         ' CAN mode is not stored separately; it is derived from the Moto2 real-time checkbox.
