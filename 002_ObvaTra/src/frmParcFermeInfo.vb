@@ -1,9 +1,9 @@
 Public Class frmParcFermeInfo
     ''' <summary>
     ''' Only the two buttons set this flag. Closing the form any other way leaves its last value,
-    ''' which is False on a new form, so the caller sees that as OK.
+    ''' which is True on a new form, so the caller sees that as Cancel.
     ''' </summary>
-    Public iboolCanceled As Boolean = False
+    Public iboolCanceled As Boolean = True
     Private Sub frmGetParcFermeInfo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' No item is preselected, so a caller reading the selection can get Nothing.
         Me.cboManufacturer.Items.Add("Aprilia")
