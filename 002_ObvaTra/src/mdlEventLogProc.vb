@@ -119,7 +119,7 @@ Module mdlEventLogProc
 #End Region
 
     ''' <summary>
-    ''' This is set by event 113 and read both by event 116 and by the RTF pass, so it outlives a
+    ''' This is set by event 113 and read by the event 116 that follows it, so it outlives a
     ''' single event.
     ''' </summary>
     Private iboolTractionControlOnInConfigDataEvent As Boolean
@@ -1656,13 +1656,13 @@ Module mdlEventLogProc
                     ' Get bits from MSB to LSB length of bit vector length
                     '--------------------------------------------------------------------------------------------------------
                     ui64BitScratch = 1
-                    ' A bit count of 0 prints the whole 64-bit word. The loop below includes both
-                    ' ends, so a count of N prints N+1 digits, from bit N down to bit 0.
-                    If ui8Scratch = 0 Then
-                        ui8Scratch = 63
+                    ' A bit count of 0, or one above 64, prints the whole 64-bit word. A count of
+                    ' N prints N digits, from bit N-1 down to bit 0.
+                    If ui8Scratch = 0 Or ui8Scratch > 64 Then
+                        ui8Scratch = 64
                     End If
                     isDisplayLine.Append("0b")
-                    For i16Scratch = ui8Scratch To 0 Step -1
+                    For i16Scratch = ui8Scratch - 1 To 0 Step -1
                         If (ui32AccumulatorScratch And (ui64BitScratch << i16Scratch)) <> 0 Then
                             isDisplayLine.Append("1")
                         Else
@@ -1839,7 +1839,7 @@ Module mdlEventLogProc
         Select Case aEvent.ibType
             Case 3, 43, 6, 41, 76, 78
                 auiEventIndexCandidate = auiEventIndex - 2
-            Case 4, 42, 77
+            Case 4, 42, 77, 79
                 ' When a finish is preceded by event 46, one more event is skipped.
                 If iStoredEventList.Item(auiEventIndex - 1).ibType = 46 Then
                     auiEventIndexCandidate = auiEventIndex - 3
@@ -2105,8 +2105,7 @@ Module mdlEventLogProc
 
         If (aui16Value And &H8000US) <> 0 Then
             ui16Scratch = CUShort((Not aui16Value) + 1)
-            ai16DisplayValue = CShort(ui16Scratch)
-            ai16DisplayValue = -ai16DisplayValue
+            ai16DisplayValue = CShort(-CInt(ui16Scratch))
         Else
             ai16DisplayValue = CShort(aui16Value)
         End If
@@ -2225,10 +2224,9 @@ Module mdlEventLogProc
 
                     ' Filter traction control settings out of the event stream when traction control is off
                     If aEvent.ibType = 116 Then
-                        ' By now preparation has run over the whole list, so this flag holds the
-                        ' value from the last event 113 in the log, not necessarily the nearest
-                        ' one.
-                        If iboolTractionControlOnInConfigDataEvent = True Then
+                        ' Preparation left the line empty when the nearest earlier event 113 had
+                        ' traction control off.
+                        If aEvent.isDisplayLine.Length > 0 Then
                             sb.AppendLine(sEventLine.ToString)
                         End If
                     Else
