@@ -205,6 +205,16 @@ Public Class ShifterJobTests
             f.btnClearDisplayedLog.PerformClick()
             Assert.Equal("", f.rtxStoredEvents.Text)
             Assert.False(f.mnuFile_SaveEventLog.Enabled)
+
+            ' A power-stroke map of 12 keyed teeth, a calibration value of -32768, and two
+            ' sessions' traction control settings, on in the first and off in the second.
+            File.WriteAllBytes(sh.Path("events.bin"), Words(&H62000005UI, 0, &H63020C00UI, 100, &H9008000UI, 200,
+                                                            &H71010000UI, 300, &H74010203UI, 400, &H71000000UI, 500, &H74010203UI, 600))
+            f.btnLoadShiftersEventLog.PerformClick()
+            UiDriver.WaitFor(Function() f.btnLoadShiftersEventLog.Enabled AndAlso f.rtxStoredEvents.Text <> "")
+            Assert.Matches("(?m)Bits: 24\):  0b0{21}101$", f.rtxStoredEvents.Text)
+            Assert.Contains("Calibration Value", f.rtxStoredEvents.Text)
+            Assert.Single(f.rtxStoredEvents.Lines, Function(l) l.Contains("TC Settings:"))
         End Using
     End Sub
 
@@ -216,7 +226,7 @@ Public Class ShifterJobTests
             f.tcMainTabControl.SelectedTab = f.tabRunTimeStats
             f.btnGetRunTimeStats.PerformClick()
             UiDriver.WaitFor(Function() f.lblRunTimeStatistics.Text.Contains("Polls answered: "))
-            Assert.Contains("Time since plugged in: 00:00:", f.lblRunTimeStatistics.Text)
+            Assert.Matches("Time since plugged in: 00:00:\d\d$", f.lblRunTimeStatistics.Text)
             Assert.True(PollsIn(f.lblRunTimeStatistics.Text) > 5)
             f.btnResetRunTimeStats.PerformClick()
             UiDriver.WaitFor(Function() PollsIn(f.lblRunTimeStatistics.Text) = 1)
