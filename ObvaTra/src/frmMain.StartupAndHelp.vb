@@ -28,7 +28,7 @@ Partial Public Class frmMain
         iui16UsbDeviceProductID = &H180
 
         ' The no-shift-below ranges: the designer's for RPM; for wheel speed in Hz about 6 to 300 km/h,
-        ' default about 30 km/h (100 Hz is about 59 km/h, frmMain.5.vb).
+        ' default about 30 km/h (100 Hz is about 59 km/h, frmMain.DataParser.vb).
         iui16NoActionBelowValue_MinRpmValue = 1500
         iui16NoActionBelowValue_MaxRpmValue = 5000
         iui16NoActionBelowValue_RpmIncrement = 100
