@@ -1,5 +1,5 @@
 Imports System.Threading
-Imports ObvaTra.GpFirmwareInfo
+Imports GpFirmwareInfo
 
 ''' <summary>
 ''' Runs the USB dialogue with the device through the form's iHidDevice. Methods return only

@@ -1,4 +1,4 @@
-Imports HmHid.Net.Forms
+Imports HmHidV4
 Imports GpFirmwareInfo
 
 Partial Public Class frmMain

@@ -1,5 +1,5 @@
 Imports GpFirmwareInfo
-Imports HmHidNamespace
+Imports HmHidV4
 
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form

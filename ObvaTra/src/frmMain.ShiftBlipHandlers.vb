@@ -1,7 +1,6 @@
 Imports System.Threading
-Imports GpFirmwareInfo.GpFirmwareInfo   'for enums NoActionBelow...
-Imports GpFirmwareInfo.Enumerations
-Imports ObvaTra.HmHidLib
+Imports GpFirmwareInfo
+Imports HmHidV4
 
 Partial Public Class frmMain
     Inherits Form
