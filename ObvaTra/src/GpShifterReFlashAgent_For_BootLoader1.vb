@@ -892,7 +892,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
         '-------------------------------------------------------------------
         '-------------------------------------------------------------------
-        '---PR4- This technique will not work in our case, as we have two,
+        ' This technique will not work in our case, as we have two,
         ' and in the future perhaps more different instruction set
         ' bootloaders
         '-------------------------------------------------------------------

@@ -73,7 +73,6 @@ Public Class GpShifterVocabulary
 
     ' value range of &H90 thru &HBF set aside for additional boot loader commands
 
-    '  ******************************************* start 0df002
     Public Const BOOT_LOADER_USB_RESPONSE__NACK As Byte = &H0
     ''' <summary>
     ''' The values &amp;H0 and &amp;H1 reappear as NACK reasons, so their meaning depends on which
@@ -93,7 +92,6 @@ Public Class GpShifterVocabulary
     Public Const BOOT_LOADER_USB_RESPONSE__NACK_REASON__EEPROM_WRITE_FAILURE As Byte = &H5
     Public Const BOOT_LOADER_USB_RESPONSE__NACK_REASON__UNRECOGNIZED_COMMAND As Byte = &H6
     Public Const BOOT_LOADER_USB_RESPONSE__NACK_REASON__CRC_ERROR As Byte = &H7
-    '  ******************************************* end 0df002
 
     Public Const DEVICE_TYPE__GP_SHIFTER As Byte = 1
 
