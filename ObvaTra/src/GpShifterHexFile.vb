@@ -55,22 +55,22 @@ Public Class GpShifterHexFile
         If Me.iboolLoadedAndValid Then
             Dim sInfo As String
 
-            Dim ui32InfoVersion As UInt32
-            Dim ui32SupportedBaudRate As UInt32
-            Dim ui32ManufacturedTimeInSeconds_From2000 As UInt32
-            Dim ui32TargetHardware_ID As UInt32
-            Dim ui32SeedValue As UInt32
+            Dim ui32TargetDevice As UInt32
+            Dim ui32FirmwareType As UInt32
+            Dim ui32FirmwareVersionInfo As UInt32
+            Dim ui32FirmwareTimestamp As UInt32
+            Dim ui32BuildNumber As UInt32
 
             ' The info block holds five consecutive 32-bit words at offsets 0, 4, 8, &HC and &H10.
             ' They are read in the order Initialize takes them.
-            ui32InfoVersion = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo)
-            ui32SupportedBaudRate = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + 4UI)
-            ui32ManufacturedTimeInSeconds_From2000 = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + 8UI)
-            ui32TargetHardware_ID = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + &HCUI)
-            ui32SeedValue = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + &H10UI)
+            ui32TargetDevice = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo)
+            ui32FirmwareType = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + 4UI)
+            ui32FirmwareVersionInfo = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + 8UI)
+            ui32FirmwareTimestamp = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + &HCUI)
+            ui32BuildNumber = Me.InstructionAtDevicePhysAddress(iui32Pic32PhysicalAddress_FirmwareInfo + &H10UI)
 
             ' This must come before the target check, which reads the device from this info.
-            Me.iFirmwareInfo.Initialize(ui32InfoVersion, ui32SupportedBaudRate, ui32ManufacturedTimeInSeconds_From2000, ui32TargetHardware_ID, ui32SeedValue)
+            Me.iFirmwareInfo.Initialize(ui32TargetDevice, ui32FirmwareType, ui32FirmwareVersionInfo, ui32FirmwareTimestamp, ui32BuildNumber)
 
             Dim iaFirmwareTargetDevices As New GpFirmwareInfo.FirmwareTargetDevices
             If (iaFirmwareTargetDevices.qboolHasItemWithID(Me.iFirmwareInfo.iFirmwareTargetDevice.ID)) Then

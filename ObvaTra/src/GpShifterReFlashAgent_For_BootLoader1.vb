@@ -215,7 +215,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
         Dim lbyWindowIndex As Byte
 
         Dim llngUsbTryCounter As Integer
-        Dim lboolGoodRead As Boolean
+        Dim lboolRetryRead As Boolean
         Dim luiCrc32Value, luiCrc32WindowValue As UInt32
 
         'This function queries the specified address and reads 1024 bytes
@@ -227,10 +227,10 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
         AttemptPageRead = False
 
-        ' Five attempts in all. lboolGoodRead stays True while another attempt is wanted and is
+        ' Five attempts in all. lboolRetryRead stays True while another attempt is wanted and is
         ' set False on a CRC match to end the loop.
         llngUsbTryCounter = 5
-        lboolGoodRead = True
+        lboolRetryRead = True
 
         '-----------------------------------------------------------
         'Begin loop for retrying USB functions...
@@ -297,7 +297,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
             'abaPageBuffer), has the CRC we calculated when we wrote the page to
             'the device.  If it doesn't, we retry this page.
 
-            lboolGoodRead = True
+            lboolRetryRead = True
 
             'A fully successful read terminates this loop
             '------------------------------------------------------------------------------
@@ -325,7 +325,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
                     AttemptPageRead = True
 
                     'E_X_I_T T_R_Y L_O_O_P F_O_R R_E_R_E_A_D
-                    lboolGoodRead = False
+                    lboolRetryRead = False
 
                 Else
 
@@ -345,7 +345,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
             'Decrementing this turns us expressly towards an aborted end...
             llngUsbTryCounter -= 1
 
-        Loop While (llngUsbTryCounter > 0) And lboolGoodRead
+        Loop While (llngUsbTryCounter > 0) And lboolRetryRead
 
     End Function
 

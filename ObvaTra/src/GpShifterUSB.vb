@@ -402,14 +402,14 @@ Public Class GpShifterUSB
     ''' </summary>
     Public Function GetDeviceFirmwareInfo(ByRef aForm As frmMain) As Boolean
         Dim lboolRetVal As Boolean = True
-        Dim lui32FirmwareAdditionalInfo As UInt32
-        Dim lui32FirmwareVersion As UInt32
+        Dim lui32BuildNumber As UInt32
+        Dim lui32TargetDevice As UInt32
         Dim lui32FirmwareBuildTimestamp As UInt32
         Dim lui32SoftwareType As UInt32
-        Dim lui32FirmwareBuildDatestamp As UInt32
+        Dim lui32FirmwareVersionInfo As UInt32
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFE0UI, lui32FirmwareVersion)
+            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFE0UI, lui32TargetDevice)
         End If
 
         If (lboolRetVal = True) Then
@@ -417,7 +417,7 @@ Public Class GpShifterUSB
         End If
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFE8UI, lui32FirmwareBuildDatestamp)
+            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFE8UI, lui32FirmwareVersionInfo)
         End If
 
         If (lboolRetVal = True) Then
@@ -425,7 +425,7 @@ Public Class GpShifterUSB
         End If
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFF0UI, lui32FirmwareAdditionalInfo)
+            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFF0UI, lui32BuildNumber)
         End If
 
         If (lboolRetVal = True) Then
@@ -442,7 +442,7 @@ Public Class GpShifterUSB
                 End If
             End If
 
-            iFirmwareInfo.Initialize(lui32FirmwareVersion, lui32SoftwareType, lui32FirmwareBuildDatestamp, lui32FirmwareBuildTimestamp, lui32FirmwareAdditionalInfo)
+            iFirmwareInfo.Initialize(lui32TargetDevice, lui32SoftwareType, lui32FirmwareVersionInfo, lui32FirmwareBuildTimestamp, lui32BuildNumber)
 
             RaiseEvent ApplicationInDeviceDiscovery("Firmware in Device:   " & iFirmwareInfo.ToStringWithTimestamp())
         End If

@@ -377,17 +377,17 @@ Partial Public Class frmMain
 
     Private Sub AdjustUIForGearCountAndForceControlsSettings()
         Dim i4Idx As Int32
-        Dim ui4GearCountImbu As UInt32
+        Dim ui4GearCount As UInt32
         Dim iboolVisibility As Boolean
 
-        ui4GearCountImbu = Convert.ToUInt32(Me.updGearCount.Value)
+        ui4GearCount = Convert.ToUInt32(Me.updGearCount.Value)
 
         'update Failsafe checkbox labels based on actual gear count for better user comprehension.
-        Me.chkFailsafeOnShiftFreq.Text = "More than " & (ui4GearCountImbu + 4).ToString & " Shifts in 5 Seconds"
-        Me.chkFailsafeOnBlipFreq.Text = "More than " & (ui4GearCountImbu + 4).ToString & " Blips in 5 Seconds"
+        Me.chkFailsafeOnShiftFreq.Text = "More than " & (ui4GearCount + 4).ToString & " Shifts in 5 Seconds"
+        Me.chkFailsafeOnBlipFreq.Text = "More than " & (ui4GearCount + 4).ToString & " Blips in 5 Seconds"
 
         'update checkbox "Do NOT shift when in 5th gear" to correct gear count.
-        Me.chkInhibitShiftFromHighGear.Text = "Do NOT shift when already in " & ui4GearCountImbu.ToString & "th gear."
+        Me.chkInhibitShiftFromHighGear.Text = "Do NOT shift when already in " & ui4GearCount.ToString & "th gear."
 
         ' Only the ratio array is tested; the HMSS, shift and blip arrays are assumed to exist
         ' whenever it does.
@@ -509,23 +509,23 @@ Partial Public Class frmMain
             iboolCorrectFirmwareVersion = Me.qboolIsFirmwareVersionAndTypeCompatible
         End If
 
-        Dim enableHmssControls As Boolean = iboolCommunicating And _
+        Dim compatibleDeviceConnected As Boolean = iboolCommunicating And _
                                             iboolCorrectFirmwareVersion
-        ' Despite the name, True means the controls may be enabled. It is False only when the
+        ' True means the controls may be enabled. It is False only when the
         ' device is communicating but the firmware is not compatible; with no connection the
         ' controls stay usable.
-        Dim disableHmssControls As Boolean = Not iboolCommunicating Or _
-                                             enableHmssControls
+        Dim allowHmssControls As Boolean = Not iboolCommunicating Or _
+                                             compatibleDeviceConnected
 
         ' The group boxes further down also require the HMSS checkbox itself to be checked.
-        chkUseHmssShiftTechnology.Enabled = disableHmssControls
+        chkUseHmssShiftTechnology.Enabled = allowHmssControls
 
-        gbxHmss_MinimumKillTimeSelectionMethod.Enabled = disableHmssControls And Me.chkUseHmssShiftTechnology.Checked
-        gbxHmss_HmssCharacteristics.Enabled = disableHmssControls And Me.chkUseHmssShiftTechnology.Checked
+        gbxHmss_MinimumKillTimeSelectionMethod.Enabled = allowHmssControls And Me.chkUseHmssShiftTechnology.Checked
+        gbxHmss_HmssCharacteristics.Enabled = allowHmssControls And Me.chkUseHmssShiftTechnology.Checked
 
-        gbxHmss_ShoeBootHardness.Enabled = disableHmssControls And Me.chkUseHmssShiftTechnology.Checked
+        gbxHmss_ShoeBootHardness.Enabled = allowHmssControls And Me.chkUseHmssShiftTechnology.Checked
 
-        lblHMSSNoteOnMaxKillTimes.Enabled = disableHmssControls And Me.chkUseHmssShiftTechnology.Checked
+        lblHMSSNoteOnMaxKillTimes.Enabled = allowHmssControls And Me.chkUseHmssShiftTechnology.Checked
     End Sub
 
     Private Sub chkUseHmssShiftTechnology_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUseHmssShiftTechnology.CheckedChanged

@@ -543,7 +543,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ParseAndDistributeReceivedData(ByRef abaResultArray() As Byte)
 
-        Dim ui8Configuration_SensorTypePacketType, ui8MixedCharactersChecksum32Bytes As Byte
+        Dim ui8PacketType, ui8PayloadByteCount As Byte
         Dim ui8Config1, ui8Config2 As Byte
         Dim ui8ConfigDataType As Byte
         Dim i16TempSignedInt As Int16
@@ -734,17 +734,17 @@ Partial Public Class frmMain
 
         ui8Config2 = abaResultArray(7)
 
-        ui8Configuration_SensorTypePacketType = (ui8Config2 And &HC0) >> 6    '0 = real-time event data, 1 = stored events, 2 = text, 3 = configuration
+        ui8PacketType = (ui8Config2 And &HC0) >> 6    '0 = real-time event data, 1 = stored events, 2 = text, 3 = configuration
 
         ' 0–63. For text packets, a value below 56 marks the last piece of a string.
-        ui8MixedCharactersChecksum32Bytes = ui8Config2 And &H3F      'Lower 6 bits: payload byte count
+        ui8PayloadByteCount = ui8Config2 And &H3F      'Lower 6 bits: payload byte count
 
-        Select Case ui8Configuration_SensorTypePacketType
+        Select Case ui8PacketType
             Case 0 'data type (56 bytes payload)
-                ParseAndDistributeEvents(abaResultArray, ui8MixedCharactersChecksum32Bytes, False)
+                ParseAndDistributeEvents(abaResultArray, ui8PayloadByteCount, False)
 
             Case 1 'event type (56 bytes payload)
-                ParseAndDistributeEvents(abaResultArray, ui8MixedCharactersChecksum32Bytes, True)
+                ParseAndDistributeEvents(abaResultArray, ui8PayloadByteCount, True)
 
             Case 2 'text type (3 to 56 bytes payload)
 
@@ -759,14 +759,14 @@ Partial Public Class frmMain
                 End If
 
                 'Extract only the sentence part of the incoming packet and add to the current text building operation...
-                If ui8MixedCharactersChecksum32Bytes > 0 Then
+                If ui8PayloadByteCount > 0 Then
                     ' The text taken is the count of payload bytes starting at byte 8, decoded
                     ' without the header bytes.
-                    isRetrievedString = System.Text.Encoding.UTF8.GetString(abaResultArray, 8, ui8MixedCharactersChecksum32Bytes)
+                    isRetrievedString = System.Text.Encoding.UTF8.GetString(abaResultArray, 8, ui8PayloadByteCount)
                     isbRunTimeStatsStringBuilder.Append(isRetrievedString)
                 End If
 
-                If ui8MixedCharactersChecksum32Bytes < 56 Then
+                If ui8PayloadByteCount < 56 Then
                     'If this is sentence completes a Run Time Statistics string, write it to the global display microcontroller statistics textbox.
                     lblRunTimeStatistics.Text = isbRunTimeStatsStringBuilder.ToString
                     iboolBuildingRunTimeStatsString = False

@@ -136,15 +136,15 @@ Partial Public Class frmMain
             ' added, so it runs once at ResumeLayout.
             .SuspendLayout()
             Dim luiPixelDeltaBetweenCheckboxes As UInteger
-            Dim x As UInteger
-            Dim y As UInteger
+            Dim luiLabelNumber As UInteger
+            Dim luiLeft As UInteger
             Dim lBitCheckboxControlSet As CheckboxControlSet
             Dim liBitRow As UInteger
             Dim liBitColumn As Integer
 
             luiPixelDeltaBetweenCheckboxes = quiPowerReintroStrategies_PixelDeltaBetweenCheckboxes()
 
-            y = quiPowerReintroStrategies_PowerStrokesLeftEdge()
+            luiLeft = quiPowerReintroStrategies_PowerStrokesLeftEdge()
 
             'We fill the five rows of a column before moving on to the next column
             For liBitColumn = -1 To 31
@@ -152,10 +152,10 @@ Partial Public Class frmMain
                 lBitCheckboxControlSet = New CheckboxControlSet()
                 'first row
                 liBitRow = 0
-                ' The variable y holds the horizontal position and is passed as the x argument;
+                ' luiLeft holds the horizontal position and is passed as the x argument;
                 ' the row label's Top is the vertical one. The row number goes in as the strategy
                 ' number, which only feeds TabIndex.
-                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, y, lblShift_PowerReintro_Strategies_VeryFast.Top, liBitColumn)
+                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, luiLeft, lblShift_PowerReintro_Strategies_VeryFast.Top, liBitColumn)
                 ' The column -1 placeholder is put on the tab, but it is not added to the control
                 ' set and gets no handler, so it never raises OnShifterConfigChanged.
                 If (liBitColumn >= 0) Then
@@ -165,7 +165,7 @@ Partial Public Class frmMain
                 .Controls.Add(lchkBox)
                 'second row
                 liBitRow = 1
-                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, y, lblShift_PowerReintro_Strategies_Fast.Top, liBitColumn)
+                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, luiLeft, lblShift_PowerReintro_Strategies_Fast.Top, liBitColumn)
                 If (liBitColumn >= 0) Then
                     lBitCheckboxControlSet.Add(lchkBox)
                     AddHandler lchkBox.CheckedChanged, AddressOf Me.OnShifterConfigChanged
@@ -173,7 +173,7 @@ Partial Public Class frmMain
                 .Controls.Add(lchkBox)
                 'third row
                 liBitRow = 2
-                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, y, lblShift_PowerReintro_Strategies_Medium.Top, liBitColumn)
+                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, luiLeft, lblShift_PowerReintro_Strategies_Medium.Top, liBitColumn)
                 If (liBitColumn >= 0) Then
                     lBitCheckboxControlSet.Add(lchkBox)
                     AddHandler lchkBox.CheckedChanged, AddressOf Me.OnShifterConfigChanged
@@ -181,7 +181,7 @@ Partial Public Class frmMain
                 .Controls.Add(lchkBox)
                 'fourth row
                 liBitRow = 3
-                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, y, lblShift_PowerReintro_Strategies_Soft.Top, liBitColumn)
+                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, luiLeft, lblShift_PowerReintro_Strategies_Soft.Top, liBitColumn)
                 If (liBitColumn >= 0) Then
                     lBitCheckboxControlSet.Add(lchkBox)
                     AddHandler lchkBox.CheckedChanged, AddressOf Me.OnShifterConfigChanged
@@ -189,7 +189,7 @@ Partial Public Class frmMain
                 .Controls.Add(lchkBox)
                 'fifth row
                 liBitRow = 4
-                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, y, lblShift_PowerReintro_Strategies_VerySoft.Top, liBitColumn)
+                lchkBox = qchkNewPowerReintroBitCheckbox(liBitRow, luiLeft, lblShift_PowerReintro_Strategies_VerySoft.Top, liBitColumn)
                 If (liBitColumn >= 0) Then
                     lBitCheckboxControlSet.Add(lchkBox)
                     AddHandler lchkBox.CheckedChanged, AddressOf Me.OnShifterConfigChanged
@@ -202,26 +202,26 @@ Partial Public Class frmMain
                     iPowerReintroStrategyBitCheckboxControlSetVisibilityManager.AddControlSet(lBitCheckboxControlSet)
                 End If
                 'Now, next column
-                y = y + luiPixelDeltaBetweenCheckboxes
+                luiLeft = luiLeft + luiPixelDeltaBetweenCheckboxes
             Next liBitColumn
 
             'Label the columns by crankshaft revolution
-            y = quiPowerReintroStrategies_PowerStrokesLeftEdge()
+            luiLeft = quiPowerReintroStrategies_PowerStrokesLeftEdge()
             Dim lLabel As Label
-            For x = 1 To 24
+            For luiLabelNumber = 1 To 24
                 lLabel = New Label()
                 lLabel.AutoSize = True
                 ' lLabel.Height is still that of a new Label here, because Size is set two lines
                 ' below.
-                lLabel.Location = New Point(y, lblShift_PowerReintro_Strategies_CranskshaftRevolution.Bottom - lLabel.Height)
-                lLabel.Name = "lblCrankshaftRotationNumberLabel_" & x.ToString()
+                lLabel.Location = New Point(luiLeft, lblShift_PowerReintro_Strategies_CranskshaftRevolution.Bottom - lLabel.Height)
+                lLabel.Name = "lblCrankshaftRotationNumberLabel_" & luiLabelNumber.ToString()
                 lLabel.Size = New System.Drawing.Size(13, 13)
-                lLabel.TabIndex = x
-                lLabel.Text = x.ToString()
+                lLabel.TabIndex = luiLabelNumber
+                lLabel.Text = luiLabelNumber.ToString()
                 .Controls.Add(lLabel)
                 ' Label n goes to index n-1, so the array needs at least 24 slots.
-                ilblaCrankshaftRotationNumberLabels(x - 1) = lLabel
-                y = y + luiPixelDeltaBetweenCheckboxes
+                ilblaCrankshaftRotationNumberLabels(luiLabelNumber - 1) = lLabel
+                luiLeft = luiLeft + luiPixelDeltaBetweenCheckboxes
             Next
 
             'save the select all/none buttons into array
@@ -422,11 +422,11 @@ Partial Public Class frmMain
         Dim lDeviceNameString As String
         Dim lNewArraySize As Integer
 
-        Dim lDeviceBroadcastDeviceInterface_u32 As DEV_BROADCAST_DEVICEINTERFACE_1 'replaces IntPtr with a char array of variable size
+        Dim lDeviceBroadcastDeviceInterface As DEV_BROADCAST_DEVICEINTERFACE_1 'replaces IntPtr with a char array of variable size
         Dim liBroadcastHeaderOnlyStructure As DEV_BROADCAST_HDR  'this is the header common to all DEV_BROADCAST messages. 
         ' it is only used to get the dbch_devicetype.
 
-        lDeviceBroadcastDeviceInterface_u32 = New DEV_BROADCAST_DEVICEINTERFACE_1 'take full control over declaration and layout of arbitrary 16bit char size array
+        lDeviceBroadcastDeviceInterface = New DEV_BROADCAST_DEVICEINTERFACE_1 'take full control over declaration and layout of arbitrary 16bit char size array
         liBroadcastHeaderOnlyStructure = New DEV_BROADCAST_HDR
         'From WM_DEVICECHANGE values, DBT_DEVICEARRIVAL, and DBT_DEVICEREMOVECOMPLETE 
 
@@ -443,10 +443,10 @@ Partial Public Class frmMain
                     'Now see if we have a HID we care about
                     lNewArraySize = Convert.ToInt32((liBroadcastHeaderOnlyStructure.dbch_size - 32) / 2) 'resize the array that represents the device name to the actual size of the name.
                     ' Make the array smaller by the size of the parts of the structure that are not the device name. 
-                    Array.Resize(lDeviceBroadcastDeviceInterface_u32.dbcc_name, lNewArraySize)
-                    Marshal.PtrToStructure(m.LParam, lDeviceBroadcastDeviceInterface_u32) 'get the data pointed to by the LParam pointer, and write the data into the DEV_BROADCAST_DEVICEINTERFACE structure
+                    Array.Resize(lDeviceBroadcastDeviceInterface.dbcc_name, lNewArraySize)
+                    Marshal.PtrToStructure(m.LParam, lDeviceBroadcastDeviceInterface) 'get the data pointed to by the LParam pointer, and write the data into the DEV_BROADCAST_DEVICEINTERFACE structure
                     ' Built from exactly lNewArraySize characters, with nothing trimmed.
-                    lDeviceNameString = New String(lDeviceBroadcastDeviceInterface_u32.dbcc_name, 0, lNewArraySize)
+                    lDeviceNameString = New String(lDeviceBroadcastDeviceInterface.dbcc_name, 0, lNewArraySize)
 
                     ' Only the path of the device being sought triggers anything. Arrival or
                     ' removal of other HID devices is ignored.
@@ -705,7 +705,7 @@ Partial Public Class frmMain
         Dim lpiApplicationConfigurationReport() As Byte
         Dim lboolTalkingToGpApp As Boolean
         Dim lboolWeAreTalkingToBootLoader As Boolean
-        Dim ltimespanFromConnectionEstablishmentToTryingToLaunchTheApp As TimeSpan
+        Dim ltimespanSinceLastFirmwareUpdate As TimeSpan
         Dim liTimeoutIndex As Integer
 
         lboolWeAreTalkingToBootLoader = False
@@ -781,10 +781,10 @@ Partial Public Class frmMain
             FirmwareUpdateTab_LogLine("Communicating with DalteRex GP Application.")
 
             'Time since the last successful firmware update
-            ltimespanFromConnectionEstablishmentToTryingToLaunchTheApp = System.DateTime.Now - idtWhenLastFirmwareUpdateWasCompletedSuccessfully
+            ltimespanSinceLastFirmwareUpdate = System.DateTime.Now - idtWhenLastFirmwareUpdateWasCompletedSuccessfully
 
             'If no firmware update just completed and the user requests one on the Firmware tab...
-            If (ltimespanFromConnectionEstablishmentToTryingToLaunchTheApp.TotalSeconds > 6) And _
+            If (ltimespanSinceLastFirmwareUpdate.TotalSeconds > 6) And _
                 (tcMainTabControl.SelectedTab Is tabFirmware) And _
                 (iboolUserIsRequestingFirmwareUpdate Or chkForceBootLoaderControl.Checked) Then
                 'then the user expects to be able to update firmware,

@@ -384,7 +384,7 @@ Partial Public Class frmMain
 #Region "--- Firmware Update"
 
   Protected Sub btnOpenHex_Click(sender As System.Object, e As System.EventArgs) Handles btnOpenHex.Click
-    Const O_HEX_FILE_PATH_LABEL_MAX_WIDTH As Integer = 20
+    Const O_HEX_FILE_PATH_LABEL_MARGIN As Integer = 20
 
     Dim fileDialog As New OpenFileDialog
     Dim iDialogResults As Integer
@@ -414,30 +414,30 @@ Partial Public Class frmMain
 
         ' Try to make sure the path and file name of the chosen file can be displayed in the control.
         Dim g As Graphics
-        Dim iCrLocation As Integer
-        Dim iNextCrLocation As Integer
+        Dim iSeparatorLocation As Integer
+        Dim iNextSeparatorLocation As Integer
         Dim sTextInControlWithExtension As String
-        Dim sfSizeOfsTextInControlWithoutExtension As New SizeF
+        Dim sfSizeOfsTextInControlWithExtension As New SizeF
 
         g = Me.CreateGraphics()
         Dim sResultsText As New Text.StringBuilder(300)
         Dim iMaxAllowedWidthOfHexFilePathAndNameInControl As Integer
         ' The allowed width is the tab width less twice the margin constant. For example, a
         ' 600-pixel tab gives 600 - 40 = 560 pixels.
-        iMaxAllowedWidthOfHexFilePathAndNameInControl = tabFirmware.Width - (O_HEX_FILE_PATH_LABEL_MAX_WIDTH * 2)
+        iMaxAllowedWidthOfHexFilePathAndNameInControl = tabFirmware.Width - (O_HEX_FILE_PATH_LABEL_MARGIN * 2)
 
         sTextInControlWithExtension = fileDialog.FileName
-        sfSizeOfsTextInControlWithoutExtension = g.MeasureString(sTextInControlWithExtension, lblHexFilePath.Font)
+        sfSizeOfsTextInControlWithExtension = g.MeasureString(sTextInControlWithExtension, lblHexFilePath.Font)
 
-        Do While sfSizeOfsTextInControlWithoutExtension.Width > iMaxAllowedWidthOfHexFilePathAndNameInControl
+        Do While sfSizeOfsTextInControlWithExtension.Width > iMaxAllowedWidthOfHexFilePathAndNameInControl
           sResultsText.Clear()
-          iCrLocation = sTextInControlWithExtension.IndexOf("\"c, 0)
-          iNextCrLocation = sTextInControlWithExtension.IndexOf("\"c, iCrLocation + 1)
+          iSeparatorLocation = sTextInControlWithExtension.IndexOf("\"c, 0)
+          iNextSeparatorLocation = sTextInControlWithExtension.IndexOf("\"c, iSeparatorLocation + 1)
           ' A separator that directly follows an earlier "..." belongs to it, so the search moves past it.
-          If sTextInControlWithExtension.Substring(iCrLocation + 1).StartsWith("...\") Then iNextCrLocation = sTextInControlWithExtension.IndexOf("\"c, iNextCrLocation + 1)
+          If sTextInControlWithExtension.Substring(iSeparatorLocation + 1).StartsWith("...\") Then iNextSeparatorLocation = sTextInControlWithExtension.IndexOf("\"c, iNextSeparatorLocation + 1)
           ' When the path holds no backslash, both indexes are -1, and with one left the second
           ' is -1. Stopping here keeps the loop from running forever on text it cannot shorten.
-          If iCrLocation = iNextCrLocation OrElse iNextCrLocation = -1 Then
+          If iSeparatorLocation = iNextSeparatorLocation OrElse iNextSeparatorLocation = -1 Then
             ' Failsafe mechanism - should never take place, but just in case... can't have the
             '  two seps being the same...
             Exit Do
@@ -445,11 +445,11 @@ Partial Public Class frmMain
           ' Each pass keeps everything up to the first separator, adds "...", and keeps everything
           ' after the second one. For example, the first pass turns C:\a\b\c.hex into
           ' C:\...\b\c.hex.
-          sResultsText.Append(sTextInControlWithExtension.Substring(0, iCrLocation + 1))
+          sResultsText.Append(sTextInControlWithExtension.Substring(0, iSeparatorLocation + 1))
           sResultsText.Append("...")
-          sResultsText.Append(sTextInControlWithExtension.Substring(iNextCrLocation))
+          sResultsText.Append(sTextInControlWithExtension.Substring(iNextSeparatorLocation))
           sTextInControlWithExtension = sResultsText.ToString()
-          sfSizeOfsTextInControlWithoutExtension = g.MeasureString(sTextInControlWithExtension, lblHexFilePath.Font)
+          sfSizeOfsTextInControlWithExtension = g.MeasureString(sTextInControlWithExtension, lblHexFilePath.Font)
         Loop
         g.Dispose()
 

@@ -240,8 +240,8 @@ Module mdlEventLogProc
         ' This value starts at 6 and is replaced by event 56. It bounds the per-gear loops of the
         ' settings events that follow. A settings event seen before any event 56 uses whatever
         ' value the last log left.
-        Static ui8MaxStrokeCount As Byte = 6
-        Static ui32AccumulatorScratch As ULong
+        Static ui8GearCount As Byte = 6
+        Static ui64PowerStrokeMap As ULong
         Static ui32RatioCount As UInteger
 
         ' The colour and name tables are indexed directly by event type, so the type must lie
@@ -869,12 +869,12 @@ Module mdlEventLogProc
             Case 56 ' Settings
                 ' Bits 19-16 hold the gear count used by later settings lines. Out-of-range values
                 ' fall back to 6 so that those loops stay within their arrays.
-                ui8MaxStrokeCount = CByte((aEvent.iui32Data And &HF0000) >> 16)
+                ui8GearCount = CByte((aEvent.iui32Data And &HF0000) >> 16)
                 'force to default in the face of an unanticipated number of gears.
-                If ui8MaxStrokeCount > aForm.updGearCount.Maximum Then
-                    ui8MaxStrokeCount = 6
-                ElseIf ui8MaxStrokeCount < aForm.updGearCount.Minimum Then
-                    ui8MaxStrokeCount = 6
+                If ui8GearCount > aForm.updGearCount.Maximum Then
+                    ui8GearCount = 6
+                ElseIf ui8GearCount < aForm.updGearCount.Minimum Then
+                    ui8GearCount = 6
                 End If
                 isDisplayLine.Clear()
                 isDisplayLine.Append(isStatsPrefix)
@@ -954,7 +954,7 @@ Module mdlEventLogProc
                 isDisplayLine.Append("HMSS MIN+ADD SETTINGS:  ")
                 ' Index i describes the shift from gear i to i+1, so a gear count of 6 gives pairs
                 ' 1-2 through 5-6.
-                For uiGearIndex = 1 To ui8MaxStrokeCount - 1
+                For uiGearIndex = 1 To ui8GearCount - 1
                     isDisplayLine.Append(uiGearIndex.ToString())
                     isDisplayLine.Append("-"c)
                     isDisplayLine.Append((uiGearIndex + 1).ToString())
@@ -990,7 +990,7 @@ Module mdlEventLogProc
                 isDisplayLine.Clear()
                 isDisplayLine.Append(isSettingsPrefix)
                 isDisplayLine.Append("SHIFT SENSITIVITY:  ")
-                For uiGearIndex = 1 To ui8MaxStrokeCount - 1
+                For uiGearIndex = 1 To ui8GearCount - 1
                     isDisplayLine.Append(uiGearIndex.ToString())
                     isDisplayLine.Append("-"c)
                     isDisplayLine.Append((uiGearIndex + 1).ToString())
@@ -1018,7 +1018,7 @@ Module mdlEventLogProc
                 isDisplayLine.Clear()
                 isDisplayLine.Append(isSettingsPrefix)
                 isDisplayLine.Append("SHIFT KILL TIMES:  ")
-                For uiGearIndex = 1 To ui8MaxStrokeCount - 1
+                For uiGearIndex = 1 To ui8GearCount - 1
                     isDisplayLine.Append(uiGearIndex.ToString())
                     isDisplayLine.Append("-"c)
                     isDisplayLine.Append((uiGearIndex + 1).ToString())
@@ -1047,7 +1047,7 @@ Module mdlEventLogProc
                 isDisplayLine.Append("BLIP SENSITIVITY:  ")
                 ' Blip values are indexed by the gear being left. Index n is shown as "n-(n-1)",
                 ' from 2 up to the gear count.
-                For uiGearIndex = 2 To ui8MaxStrokeCount
+                For uiGearIndex = 2 To ui8GearCount
                     isDisplayLine.Append(uiGearIndex.ToString())
                     isDisplayLine.Append("-"c)
                     isDisplayLine.Append((uiGearIndex - 1).ToString())
@@ -1073,7 +1073,7 @@ Module mdlEventLogProc
                 isDisplayLine.Clear()
                 isDisplayLine.Append(isSettingsPrefix)
                 isDisplayLine.Append("BLIP KILL TIMES:  ")
-                For uiGearIndex = 2 To ui8MaxStrokeCount
+                For uiGearIndex = 2 To ui8GearCount
                     isDisplayLine.Append(uiGearIndex.ToString())
                     isDisplayLine.Append("-"c)
                     isDisplayLine.Append((uiGearIndex - 1).ToString())
@@ -1159,7 +1159,7 @@ Module mdlEventLogProc
                 iui16aPerStrokeValues(4) = CByte(aEvent.iui32TimeStamp >> 16 And 255)
                 iui16aPerStrokeValues(5) = CByte(aEvent.iui32TimeStamp >> 8 And 255)
                 iui16aPerStrokeValues(6) = CByte(aEvent.iui32TimeStamp And 255)
-                For uiGearIndex = 1 To ui8MaxStrokeCount - 1
+                For uiGearIndex = 1 To ui8GearCount - 1
                     isDisplayLine.Append(uiGearIndex.ToString())
                     isDisplayLine.Append("-"c)
                     isDisplayLine.Append((uiGearIndex + 1).ToString())
@@ -1419,7 +1419,7 @@ Module mdlEventLogProc
                     isDisplayLine.Append("TC Settings:  ")
                     ' Gear indices run from 1 up to the gear count. Index 0 is loaded but not
                     ' printed.
-                    For uiGearIndex = 1 To ui8MaxStrokeCount
+                    For uiGearIndex = 1 To ui8GearCount
                         isDisplayLine.Append(qsTractionControlSettingStringFromValues(uiGearIndex, _
                                                                                       iui16aTcAcceptableAccelAmtsByGear(uiGearIndex), _
                                                                                       iui8aTcActionBandWidthSettingsByGear(uiGearIndex)))
@@ -1579,9 +1579,9 @@ Module mdlEventLogProc
 
                 If aboolIsStoredEvent = True Then
                     'keep the data of this event in a 64-bit word for display with the power-stroke map event that follows.
-                    ui32AccumulatorScratch = aEvent.iui32TimeStamp
-                    ui32AccumulatorScratch <<= 24
-                    ui32AccumulatorScratch = ui32AccumulatorScratch Or aEvent.iui32Data
+                    ui64PowerStrokeMap = aEvent.iui32TimeStamp
+                    ui64PowerStrokeMap <<= 24
+                    ui64PowerStrokeMap = ui64PowerStrokeMap Or aEvent.iui32Data
 
                 Else
                     'real-time event.
@@ -1623,7 +1623,7 @@ Module mdlEventLogProc
 
                     ' This completes the 64-bit power-stroke map started by event 98. Example: a
                     ' data low byte of 0x81 sets bits 63 and 56 of the accumulator.
-                    ui32AccumulatorScratch = ui32AccumulatorScratch Or (ui64BitScratch << 56)
+                    ui64PowerStrokeMap = ui64PowerStrokeMap Or (ui64BitScratch << 56)
 
                     isDisplayLine.Clear()
                     isDisplayLine.Append(isInfoPrefix)
@@ -1663,7 +1663,7 @@ Module mdlEventLogProc
                     End If
                     isDisplayLine.Append("0b")
                     For i16Scratch = ui8Scratch - 1 To 0 Step -1
-                        If (ui32AccumulatorScratch And (ui64BitScratch << i16Scratch)) <> 0 Then
+                        If (ui64PowerStrokeMap And (ui64BitScratch << i16Scratch)) <> 0 Then
                             isDisplayLine.Append("1")
                         Else
                             isDisplayLine.Append("0")
