@@ -26,11 +26,11 @@ Public Class FirmwareInfo
     Public Overridable Sub Initialize()
         Dim loTargetDevices As FirmwareTargetDevices = New FirmwareTargetDevices()
         Dim loFirmwareTypes As FirmwareTypes = New FirmwareTypes()
-        ' qItemWithIndex matches by ID, not by position. No target device has ID 0, so this yields
+        ' qItemWithID matches by ID, not by position. No target device has ID 0, so this yields
         ' the unknown entry.
-        Me.iFirmwareTargetDevice = loTargetDevices.qItemWithIndex(CUInt(0))
+        Me.iFirmwareTargetDevice = loTargetDevices.qItemWithID(CUInt(0))
         ' ID 0 matches the boot loader entry in FirmwareTypes.
-        Me.iFirmwareType = loFirmwareTypes.qItemWithIndex(CUInt(0))
+        Me.iFirmwareType = loFirmwareTypes.qItemWithID(CUInt(0))
         Me.iFirmwareVersion = New FirmwareVersion(CUInt(0))
         ' Zero decodes to 2012/01/01 00:00 and reads back as 0, so ToStringWithTimestamp leaves it
         ' out.
@@ -42,8 +42,8 @@ Public Class FirmwareInfo
                             ByVal aui32BuildNumber As UInt32)
         Dim loTargetDevices As FirmwareTargetDevices = New FirmwareTargetDevices()
         Dim loFirmwareTypes As FirmwareTypes = New FirmwareTypes()
-        Me.iFirmwareTargetDevice = loTargetDevices.qItemWithIndex(aui32TargetDevice)
-        Me.iFirmwareType = loFirmwareTypes.qItemWithIndex(aui32FirmwareType)
+        Me.iFirmwareTargetDevice = loTargetDevices.qItemWithID(aui32TargetDevice)
+        Me.iFirmwareType = loFirmwareTypes.qItemWithID(aui32FirmwareType)
         Me.iFirmwareVersion = New FirmwareVersion(aui32FirmwareVersionInfo)
         Me.iFirmwareTimestamp = New FirmwareTimestamp(aui32FirmwareTimestamp)
         Me.iFirmwareBuildNumber = New FirmwareBuildNumber(aui32BuildNumber)

@@ -64,7 +64,7 @@ Public Class FirmwareTargetDevices
     ''' Looks up by ID, not by index, and the first match wins. With no match it returns
     ''' iUnknownType, never Nothing.
     ''' </summary>
-    Public Function qItemWithIndex(ByVal aui32ID As UInt32) As FirmwareTargetDevice
+    Public Function qItemWithID(ByVal aui32ID As UInt32) As FirmwareTargetDevice
         Dim loReturnValue As FirmwareTargetDevice
         loReturnValue = Me.iUnknownType
         For Each loSpecific As FirmwareTargetDevice In Me
@@ -289,7 +289,7 @@ Public Class FirmwareTypes
     ''' <summary>
     ''' Looks up by ID, not by index. With no match it returns iUnknownType, never Nothing.
     ''' </summary>
-    Public Function qItemWithIndex(ByVal aui32ID As UInt32) As FirmwareType
+    Public Function qItemWithID(ByVal aui32ID As UInt32) As FirmwareType
         Dim loReturnValue As FirmwareType
         loReturnValue = Me.iUnknownType
         For Each loSpecific As FirmwareType In Me

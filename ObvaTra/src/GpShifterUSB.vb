@@ -131,8 +131,8 @@ Public Class GpShifterUSB
     ''' </summary>
     Public Function AttemptConnectToBootLoaderAndGatherInformation(ByRef aForm As frmMain) As Boolean
         Dim lboolRetVal As Boolean = False
-        Dim lStringToReturn As String
-        Dim lstrTempByteHold As String
+        Dim lstrSiliconRevision As String
+        Dim lstrDescription As String
         Dim lbyteTempBytes(63) As Byte
 
         ' Cleared first so a failed attempt never keeps an agent or a connected flag from an
@@ -154,13 +154,13 @@ Public Class GpShifterUSB
                         ' The revision is the top 4 bits of the raw ID, so 0 to 15; only 1
                         ' gets the letter form, other values show as plain decimal.
                         If (iui32ProcessorSiliconRevision = 1UI) Then
-                            lStringToReturn = "A1"
+                            lstrSiliconRevision = "A1"
                         Else
-                            lStringToReturn = iui32ProcessorSiliconRevision.ToString
+                            lstrSiliconRevision = iui32ProcessorSiliconRevision.ToString
                         End If
 
                         'Found it.  Good.
-                        RaiseEvent ShifterUsbInfo("Processor Revision: " & lStringToReturn)
+                        RaiseEvent ShifterUsbInfo("Processor Revision: " & lstrSiliconRevision)
                         lboolRetVal = True
                     ' An unknown processor raises error 18 only. The later steps are skipped
                     ' and the function ends with False, without ShifterUsbNoDeviceFound.
@@ -203,19 +203,19 @@ Public Class GpShifterUSB
                                 'This is the correct boot loader major version.
 
                                 'Set the ReFlashAgent.
-                                lstrTempByteHold = ibBootLoaderVersionMajor.ToString & "." & ibBootLoaderVersionMinor.ToString
+                                lstrDescription = ibBootLoaderVersionMajor.ToString & "." & ibBootLoaderVersionMinor.ToString
                                 ' Any minor version is accepted under major 1.
                                 iReFlashAgent = New GpShifterReFlashAgent_For_BootLoader1
                             Case Else
                                 ' An unknown major leaves the agent Nothing, which leads to
                                 ' error 15 below.
-                                lstrTempByteHold = "Unknown"
+                                lstrDescription = "Unknown"
 
                                 'Unknown.
                                 iReFlashAgent = Nothing
                         End Select
 
-                        RaiseEvent BootLoaderVersionDiscovery("Boot Loader Version:   " & lstrTempByteHold & ".")
+                        RaiseEvent BootLoaderVersionDiscovery("Boot Loader Version:   " & lstrDescription & ".")
 
 
                         'Initialize pointers.
@@ -240,13 +240,13 @@ Public Class GpShifterUSB
                                     ' 0 is also what a reply with a status byte other than 1
                                     ' leaves here.
                                     Case 0, 1
-                                        lstrTempByteHold = "none"
+                                        lstrDescription = "none"
                                     Case 2
-                                        lstrTempByteHold = "RL type"
+                                        lstrDescription = "RL type"
                                     Case Else
-                                        lstrTempByteHold = "unknown"
+                                        lstrDescription = "unknown"
                                 End Select
-                                RaiseEvent ShifterUsbInfo("Boot Loader Firmware Type Restriction:   " & lstrTempByteHold & ".")
+                                RaiseEvent ShifterUsbInfo("Boot Loader Firmware Type Restriction:   " & lstrDescription & ".")
 
 
                                 ' The only place iboolIsConnected becomes True;

@@ -508,12 +508,12 @@ Partial Public Class frmMain
                         BuildConfigPacket4(laui8SendMessage)
                     Case &H4C
                         ReDim Preserve laui8SendMessage(0 To 63)
-                        Dim licfld As UShort
-                        licfld = CUInt(My.Forms.frmParcFermeInfo.updRiderNumber.Value)
+                        Dim lui16RiderNumber As UShort
+                        lui16RiderNumber = CUInt(My.Forms.frmParcFermeInfo.updRiderNumber.Value)
                         ' Rider number goes low byte first. For example, 300 gives byte 9 = 44 and
-                        ' byte 10 = 1. Values above 65535 do not fit licfld.
-                        laui8SendMessage(9) = licfld And &HFF
-                        laui8SendMessage(10) = licfld >> 8
+                        ' byte 10 = 1. Values above 65535 do not fit lui16RiderNumber.
+                        laui8SendMessage(9) = lui16RiderNumber And &HFF
+                        laui8SendMessage(10) = lui16RiderNumber >> 8
                         ' Byte 11 is 0 both with nothing selected and with the first manufacturer
                         ' selected.
                         If My.Forms.frmParcFermeInfo.cboManufacturer.SelectedIndex < 0 Then

@@ -573,7 +573,7 @@ Partial Public Class frmMain
 
             Dim PI As Double = 3.141592653589793
 
-            Dim inches_in_one_meter As Double = 25.4
+            Dim mm_in_one_inch As Double = 25.4
             Dim miles_in_one_kilometer As Double = 0.621371192237334
             Dim TireNumberLeft As Double
             Dim TireNumberMiddle As Double
@@ -593,26 +593,26 @@ Partial Public Class frmMain
 
             'New ratio method
             Dim TireProdOverallTireDiameterMiddle As Double
-            Dim TireDiameterMm As Double
-            Dim TireCircumferenceMm As Double
-            Dim TireForceCircumference As Double
+            Dim RimDiameterM As Double
+            Dim TireCircumferenceM As Double
+            Dim SidewallHeightM As Double
             Dim FrontSprocketToRearSprocketGearRear As Double
 
             Dim fRevsPerSecLeft As Double
             Dim fRevsPerSecRight As Double
-            Dim MphToKmph As Double
-            Dim metric_rpms As Double
+            Dim SpeedKmh As Double
+            Dim RevsPerHour As Double
 
             '-------- NEW METHOD -----------
-            TireDiameterMm = TireNumberRight * inches_in_one_meter / 1000
+            RimDiameterM = TireNumberRight * mm_in_one_inch / 1000
             ' With updTireNumber1 at 180 and updTireNumber2 at 55: 180 × 55 × 0.00001 = 0.099.
-            TireForceCircumference = TireNumberLeft * TireNumberMiddle * 0.00001
+            SidewallHeightM = TireNumberLeft * TireNumberMiddle * 0.00001
 
             ' The second term is added twice: 0.4318 + 2 × 0.099 = 0.6298, then π × 0.6298 ≈
             ' 1.9786 at the next step.
-            TireProdOverallTireDiameterMiddle = TireDiameterMm + 2.0 * TireForceCircumference
+            TireProdOverallTireDiameterMiddle = RimDiameterM + 2.0 * SidewallHeightM
 
-            TireCircumferenceMm = PI * TireProdOverallTireDiameterMiddle
+            TireCircumferenceM = PI * TireProdOverallTireDiameterMiddle
 
 
             ' Value is Decimal, so a rear tooth count of 0 throws DivideByZeroException here. For
@@ -620,7 +620,7 @@ Partial Public Class frmMain
             ' turn.
             FrontSprocketToRearSprocketGearRear = updFrontSprocketTeeth.Value / updRearSprocketTeeth.Value
 
-            FrontSprocketToRearSprocketGearRear = FrontSprocketToRearSprocketGearRear * TireCircumferenceMm
+            FrontSprocketToRearSprocketGearRear = FrontSprocketToRearSprocketGearRear * TireCircumferenceM
 
 
             '-------- NEW METHOD -----------
@@ -633,16 +633,16 @@ Partial Public Class frmMain
 
             ' Worked through: 25 × 3600 = 90000, × 0.6595 = 59355, / 1000 ≈ 59 km/h, or about 37
             ' mph after the conversion below.
-            metric_rpms = fRevsPerSecRight * 3600
+            RevsPerHour = fRevsPerSecRight * 3600
 
-            MphToKmph = metric_rpms * FrontSprocketToRearSprocketGearRear
-            MphToKmph = MphToKmph / 1000
+            SpeedKmh = RevsPerHour * FrontSprocketToRearSprocketGearRear
+            SpeedKmh = SpeedKmh / 1000
 
             Dim speed As Double
             If chkKMH.Checked = True Then
-                speed = MphToKmph
+                speed = SpeedKmh
             Else
-                speed = MphToKmph * miles_in_one_kilometer
+                speed = SpeedKmh * miles_in_one_kilometer
             End If
 
             lblSpeed.Text = speed.ToString("F0")

@@ -477,7 +477,7 @@ Partial Public Class frmMain
         Dim lfReturnValue As Single = 18.0F
 
         If Not IsNothing(iaShiftCriteriaControls) And Not IsNothing(iaBlipCriteriaControls) Then
-            Dim lfInputConnectorsCount As UInteger = 0
+            Dim luiVisibleForceControlCount As UInteger = 0
             Dim lfAccumulatedForce As Single = 0.0F
 
             Dim lupdShiftForce As NumericUpDown
@@ -486,7 +486,7 @@ Partial Public Class frmMain
                 lupdShiftForce =
                     iaShiftCriteriaControls(iShiftForcesControlSetCounter).irefForceUpDown
                 If lupdShiftForce.Visible Then
-                    lfInputConnectorsCount += 1
+                    luiVisibleForceControlCount += 1
                     lfAccumulatedForce += CSng(lupdShiftForce.Value)
                 End If
             Next
@@ -500,7 +500,7 @@ Partial Public Class frmMain
                     lupdBlipForce =
                         iaBlipCriteriaControls(iBlipForcesControlSetCounter).irefForceUpDown
                     If lupdBlipForce.Visible Then
-                        lfInputConnectorsCount += 1
+                        luiVisibleForceControlCount += 1
                         lfAccumulatedForce += CSng(lupdBlipForce.Value)
                     End If
                 Next
@@ -508,8 +508,8 @@ Partial Public Class frmMain
 
             ' Any nonzero UInteger converts to True here, so the average is taken only when at
             ' least one control was counted.
-            If lfInputConnectorsCount Then _
-                lfReturnValue = lfAccumulatedForce / lfInputConnectorsCount
+            If luiVisibleForceControlCount Then _
+                lfReturnValue = lfAccumulatedForce / luiVisibleForceControlCount
         End If
         Return lfReturnValue
 
@@ -524,14 +524,14 @@ Partial Public Class frmMain
             ' The search starts above the allowed maximum so that the first visible force always
             ' replaces it.
             lfReturnValue = updShiftForce12.Maximum + 1.0
-            Dim lfInputConnectorsCount As UInteger = 0
+            Dim luiVisibleForceControlCount As UInteger = 0
             Dim lupdForce As NumericUpDown
 
             For iShiftForcesControlSetCounter As UInteger = 0 To iaShiftCriteriaControls.Length - 1
                 lupdForce =
                     iaShiftCriteriaControls(iShiftForcesControlSetCounter).irefForceUpDown
                 If lupdForce.Visible Then
-                    lfInputConnectorsCount += 1
+                    luiVisibleForceControlCount += 1
                     If CSng(lupdForce.Value) < lfReturnValue _
                         Then lfReturnValue = CSng(lupdForce.Value)
                 End If
@@ -542,14 +542,14 @@ Partial Public Class frmMain
                     lupdForce =
                         iaBlipCriteriaControls(iBlipForcesControlSetCounter).irefForceUpDown
                     If lupdForce.Visible Then
-                        lfInputConnectorsCount += 1
+                        luiVisibleForceControlCount += 1
                         If CSng(lupdForce.Value) < lfReturnValue _
                             Then lfReturnValue = CSng(lupdForce.Value)
                     End If
                 Next
             End If
 
-            If lfInputConnectorsCount = 0 Then
+            If luiVisibleForceControlCount = 0 Then
                 ' The fallback when nothing is visible is the lower of the 3-4 shift force and the
                 ' 3-2 blip force.
                 lfReturnValue = Math.Min(updShiftForce34.Value, updBlipForce32.Value)
@@ -631,9 +631,9 @@ Partial Public Class frmMain
 
         ' The Static text is built once, on the first click, and reused for the life of the
         ' process.
-        Static solrfMsgString As String
+        Static sReleaseForceMsgString As String
 
-        If solrfMsgString Is Nothing Then
+        If sReleaseForceMsgString Is Nothing Then
             Dim lobjMsgGenStringBuilder As New Text.StringBuilder(100)
 
             lobjMsgGenStringBuilder.Append("Once a Shift or Blip has been performed, the shifter will not perform another ")
@@ -654,10 +654,10 @@ Partial Public Class frmMain
             lobjMsgGenStringBuilder.Append("based on all the shift trigger forces.  (Blip forces are also included if any outputs ")
             lobjMsgGenStringBuilder.Append("are set to carry BLIP output signals.)")
 
-            solrfMsgString = lobjMsgGenStringBuilder.ToString
+            sReleaseForceMsgString = lobjMsgGenStringBuilder.ToString
         End If
 
-        MessageBox.Show(solrfMsgString, isAppWindowCaptionBase, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(sReleaseForceMsgString, isAppWindowCaptionBase, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 

@@ -130,7 +130,7 @@ Partial Public Class frmMain
     ''' Failsafes tabs; every other type the reverse.
     ''' </summary>
     Private Sub RegisterFirmwareTypeInDevice(ByVal aui32FirmwareType As UInt32)
-        iFirmwareTypeInDevice = New FirmwareTypes().qItemWithIndex(aui32FirmwareType)
+        iFirmwareTypeInDevice = New FirmwareTypes().qItemWithID(aui32FirmwareType)
         iboolFirmwareTypeIsRpmLimitingType = (aui32FirmwareType = 2UI)
         If iboolFirmwareTypeIsRpmLimitingType Then
             RpmControlGroup_EnsureShown()

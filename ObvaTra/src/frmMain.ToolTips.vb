@@ -177,7 +177,7 @@ Partial Public Class frmMain
             "giving you a race-winning advantage over riders with other quickshifters."
         ttToolTipUtility.SetToolTip(chkUseHmssShiftTechnology, s)
 
-        ' This text is not used until the HMSS loop below, and as2 is built in between. s must not
+        ' This text is not used until the HMSS loop below, and sAdditionalKillTimeTip is built in between. s must not
         ' be reassigned before that loop, or every minimum-kill-time box shows the wrong text.
         s = "When HM Seamless Shift Technology is enabled, the Shifter will not look for" & vbCrLf & _
             "opportunities to re-apply power to the rear wheel UNTIL this amount of time" & vbCrLf & _
@@ -188,7 +188,7 @@ Partial Public Class frmMain
 
         ' This is kept in its own variable rather than in s, because s still holds the
         ' minimum-kill-time text that the same loop needs.
-        Dim as2 As String = _
+        Dim sAdditionalKillTimeTip As String = _
             "When HM Seamless Shift Technology is enabled, once the Shifter sees an opportunity to re-apply" & vbCrLf & _
             "power to the rear wheel, it will add this amount of delay (in milliseconds) to before restoring" & vbCrLf & _
             "power to the rear wheel." & vbCrLf & vbCrLf & _
@@ -208,9 +208,9 @@ Partial Public Class frmMain
         ' the shift array, or this loop throws IndexOutOfRangeException.
         For i = 0 To iaShiftCriteriaControls.Length - 1
             ttToolTipUtility.SetToolTip(iaHmssCriteriaControls(i).irefUseCheckbox, "Use HMSS when a shift is initiated from this gear.")
-            ' s here is still the minimum-kill-time text assigned above the as2 block.
+            ' s here is still the minimum-kill-time text assigned above the sAdditionalKillTimeTip block.
             ttToolTipUtility.SetToolTip(iaHmssCriteriaControls(i).irefHmssMinKillTimeUpDown, s)
-            ttToolTipUtility.SetToolTip(iaHmssCriteriaControls(i).irefHmssAdditionalKillTimeUpDown, as2)
+            ttToolTipUtility.SetToolTip(iaHmssCriteriaControls(i).irefHmssAdditionalKillTimeUpDown, sAdditionalKillTimeTip)
         Next i
         ttToolTipUtility.SetToolTip(trkRiderShiftStyle_BootHardness, "Set this control to indicate relative hardness of rider's shoes or boots.")
 

@@ -1730,7 +1730,7 @@ Module mdlEventLogProc
 
                 ' An ID missing from the collection shows "1" in place of a type.
                 If entireFirmwareCollection.qboolHasItemWithID(aEvent.iui32Data) = True Then
-                    typeSelected = entireFirmwareCollection.qItemWithIndex(aEvent.iui32Data)
+                    typeSelected = entireFirmwareCollection.qItemWithID(aEvent.iui32Data)
                 End If
 
                 isDisplayLine.Append("   ")
