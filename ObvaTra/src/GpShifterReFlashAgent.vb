@@ -177,7 +177,7 @@ Public MustInherit Class GpShifterReFlashAgent
 
     InvokeEventReFlashInfo("Telling Boot Loader to give control to ELBELIA Quickshifter GP Application.")
 
-    baTxReport(0) = 130   'The Boot Loader hasn't the smarts to do a "VendorGetCommand" right now (v3.0.1);  just fire up the Application code block already!
+    baTxReport(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__JUMP_TO_APPLICATION_ENTRY_POINT   'The Boot Loader hasn't the smarts to do a "VendorGetCommand" right now (v3.0.1);  just fire up the Application code block already!
 
     ' Write gets a 64-byte receive buffer. Its result is not examined before True is returned.
     aForm.iHidDevice.Write(baTxReport, baRxReport)

@@ -178,14 +178,14 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
         NotifyDeviceProgramHasBeenVerified = False
 
-        lby1aWriteArray(0) = &H86 'BL_COMMAND__DEVICE_PROGRAM_HAS_BEEN_VERIFIED
+        lby1aWriteArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__RECORD_PROGRAM_HAS_BEEN_VALIDATED
 
         'Send the command to the device
         aShifterUsb.GenericWriteByteArrayToDevice(aForm, lby1aWriteArray, lui8aReadArray)
 
         If llngUsbIoResult = 0 Then
 
-            If lui8aReadArray(0) = &H1 Then
+            If lui8aReadArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK Then
 
                 'Success
                 NotifyDeviceProgramHasBeenVerified = True
@@ -236,7 +236,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
         'Begin loop for retrying USB functions...
         Do
 
-            lbyaWriteArray(0) = &H80 'WRITE: &H80 = command: BL_COMMAND__READ_DATA
+            lbyaWriteArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__READ_PROGRAM_MEMORY_PAGE
             lbyWindowIndex = 0
 
             '----------------------------------------------------------------
@@ -554,7 +554,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
         'mow on to sending the page to device...
         '------------------------------------------------------
 
-        lbyaWriteArray(0) = &H81 'BL_COMMAND__WRITE_DATA
+        lbyaWriteArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__WRITE_PROGRAM_MEMORY
 
         Dim llngUsbTryCounter As Integer
         Dim lbyMessageWindowIndex As Byte
@@ -603,7 +603,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
                         ' A reply byte 0 of 0 is a NACK with its reason in byte 1; a byte 0 of 1
                         ' is an ACK.
-                        If lbyaReadArray(0) = &H0 Then
+                        If lbyaReadArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__NACK Then
                             'Usb read succeed, comms succeed
                             'The 2nd read byte might contain the Nack Reason...
                             lboolDeviceReflashFailure = Me.qboolEvaluateNackReason(lbyaReadArray(1), lbyaWriteArray(0))
@@ -616,7 +616,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
                 End Select
 
             Loop While (lbyMessageWindowIndex < 17) And _
-                        (lbyaReadArray(0) = &H1) And _
+                        (lbyaReadArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK) And _
                         Not lboolDeviceReflashFailure And _
                         aForm.iHidDevice.CanCommunicate
 
@@ -630,7 +630,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
             'written, not read back.
 
             'If we're not engaged in a failure, we now send the final page window, sized at 12 bytes...
-            If Not lboolDeviceReflashFailure And (lbyaReadArray(0) = &H1) Then
+            If Not lboolDeviceReflashFailure And (lbyaReadArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK) Then
 
                 ' The index is 17 here, so scratch bytes 1020 to 1031 (the last 4 page bytes and
                 ' the CRC) go out as 12 data bytes.
@@ -662,12 +662,12 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
                     Case Else
 
-                        If lbyaReadArray(0) = &H0 Then
+                        If lbyaReadArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__NACK Then
                             'Usb read succeeds, comms succeed
                             'The 2nd read byte might contain the Nack Reason...
                             lboolDeviceReflashFailure = Me.qboolEvaluateNackReason(lbyaReadArray(1), lbyaWriteArray(0))
 
-                        ElseIf lbyaReadArray(0) = &H1 Then
+                        ElseIf lbyaReadArray(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK Then
                             'Success!
                             lboolDeviceReflashAcknowledgesPageWritten = True
                             ' Only the ACK to this final window marks the page as written.

@@ -371,7 +371,7 @@ Public Class GpShifterUSB
         Dim lboolRetVal As Boolean = True
 
         'Send control message.
-        lbyteBytesToSend(0) = &H87
+        lbyteBytesToSend(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__READ_MEMORY_WORD
 
         'Write the requested address in bytes 4-7.
         lbyteBytesToSend(4) = qbExtractedByte(aui32PhysPgmAddr, 0)
@@ -381,7 +381,7 @@ Public Class GpShifterUSB
 
         Call GenericWriteByteArrayToDevice(aForm, lbyteBytesToSend, lbyteBytesReadIn)
 
-        If (iiLastUsbReadResult = LAST_USB_READ_RESULT__OK And lbyteBytesReadIn(0) = &H1) Then
+        If (iiLastUsbReadResult = LAST_USB_READ_RESULT__OK And lbyteBytesReadIn(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK) Then
             ' Reply bytes 4-7 are passed highest index first, mirroring the byte positions
             ' used for the address on send.
             aui32InstructionRead = qui32Assembled32BitValue(lbyteBytesReadIn(7), lbyteBytesReadIn(6), lbyteBytesReadIn(5), lbyteBytesReadIn(4))
@@ -460,7 +460,7 @@ Public Class GpShifterUSB
         Dim lbyteBytesToSend(0) As Byte
         Dim lbyteBytesReadIn(7) As Byte
 
-        lbyteBytesToSend(0) = &H83
+        lbyteBytesToSend(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__READ_PROCESSOR_ID
 
         '-----------------------------------
         'Write to USB.
@@ -486,14 +486,14 @@ Public Class GpShifterUSB
         Dim lbyteBytesToSend(0) As Byte
         Dim lbyteBytesReadIn(7) As Byte
 
-        lbyteBytesToSend(0) = &H85
+        lbyteBytesToSend(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__READ_DEVICE_TYPE
 
         '-----------------------------------
         'Write to USB.
         GenericWriteByteArrayToDevice(aForm, lbyteBytesToSend, lbyteBytesReadIn)
         '-----------------------------------
 
-        If (iiLastUsbReadResult = LAST_USB_READ_RESULT__OK And lbyteBytesReadIn(0) = &H1) Then
+        If (iiLastUsbReadResult = LAST_USB_READ_RESULT__OK And lbyteBytesReadIn(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK) Then
             ' CInt throws OverflowException for a reply above &H7FFFFFFF instead of returning
             ' False.
             iiAttachedDevice = CInt(qui32Assembled32BitValue(lbyteBytesReadIn(7), lbyteBytesReadIn(6), lbyteBytesReadIn(5), lbyteBytesReadIn(4)))
@@ -515,7 +515,7 @@ Public Class GpShifterUSB
 
         '1.  Try boot loader V1.
 
-        lbyteBytesToSend(0) = &H84
+        lbyteBytesToSend(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__READ_BOOT_LOADER_VERSION
 
         '-----------------------------------
         'Write to USB.
@@ -523,7 +523,7 @@ Public Class GpShifterUSB
         '-----------------------------------
 
         If (iiLastUsbReadResult = LAST_USB_READ_RESULT__OK And _
-            lbyteBytesReadIn(0) = &H1) Then
+            lbyteBytesReadIn(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK) Then
 
             ibBootLoaderVersionMajor = lbyteBytesReadIn(4)
             ibBootLoaderVersionMinor = lbyteBytesReadIn(5)
@@ -551,7 +551,7 @@ Public Class GpShifterUSB
 
         '1.  Try boot loader V1.
 
-        lbyteBytesToSend(0) = &H89
+        lbyteBytesToSend(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__ACCEPTED_FIRMWARE_TYPE
 
         '-----------------------------------
         'Write to USB.
@@ -560,7 +560,7 @@ Public Class GpShifterUSB
 
         If (iiLastUsbReadResult = LAST_USB_READ_RESULT__OK) Then
             lboolRetVal = True
-            If (lbyteBytesReadIn(0) = &H1) Then
+            If (lbyteBytesReadIn(0) = GpShifterVocabulary.BOOT_LOADER_USB_RESPONSE__ACK) Then
                 ibBootLoaderWillAcceptFirmwareType = lbyteBytesReadIn(4)
             Else
                 ibBootLoaderWillAcceptFirmwareType = 0
@@ -588,7 +588,7 @@ Public Class GpShifterUSB
         iboolTalkingToBootLoader = False
 
         '1.  Send query as to whether or not I'm connected to a boot loader.
-        lsBytesToSend(0) = &H41
+        lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__AM_I_TALKING_TO_BOOT_LOADER
 
         '-----------------------------------
         'Write to USB.
@@ -605,7 +605,7 @@ Public Class GpShifterUSB
                 '2.  If I'm connected to a boot loader, tell it to keep waiting for a new update.
                 RaiseEvent ShifterUsbInfo("> Telling Boot Loader to wait for firmware update.")
 
-                lsBytesToSend(0) = &H42
+                lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__LET_ME_TALK_TO_BOOT_LOADER
 
                 '-----------------------------------
                 'Write to USB.
@@ -633,7 +633,7 @@ Public Class GpShifterUSB
 
                 RaiseEvent ShifterUsbInfo("> Telling ELBELIA Quickshifter GP Application to give control to Boot Loader.")
 
-                lsBytesToSend(0) = &H42
+                lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__LET_ME_TALK_TO_BOOT_LOADER
 
                 '-----------------------------------
                 'Write to USB.
@@ -713,7 +713,7 @@ Public Class GpShifterUSB
                     If (aForm.iHidDevice.CanCommunicate = True) Then
                         ' Asks again with &H41; only a 1,0 reply now counts as the boot
                         ' loader.
-                        lsBytesToSend(0) = &H41
+                        lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__AM_I_TALKING_TO_BOOT_LOADER
 
                         '-----------------------------------
                         'Write to USB.

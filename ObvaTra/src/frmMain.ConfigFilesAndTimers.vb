@@ -476,7 +476,7 @@ Partial Public Class frmMain
         If iHidDevice.CanCommunicate Then
 
             If Not iboolInitialDeviceDataRequested Then
-                laui8SendMessage(0) = &H30
+                laui8SendMessage(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_INITIAL_DATA
 
                 iboolInitialDeviceDataRequested = True
                 ' Sleep blocks the UI thread for 200 ms. The request byte set above is still sent
@@ -487,26 +487,26 @@ Partial Public Class frmMain
             ElseIf (iDeviceCommandQueue.Count > 0) Then
                 laui8SendMessage(0) = iDeviceCommandQueue.Dequeue
                 Select Case laui8SendMessage(0)
-                    ' Only &H3A regathers from the controls. The other packet builds use whatever
-                    ' the config data holds when they are dequeued.
-                    Case &H3A
+                    ' Only ACCEPT_CONFIG_DATA_PART_1 regathers from the controls. The other packet
+                    ' builds use whatever the config data holds when they are dequeued.
+                    Case GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_1
                         GatherConfigDataDataFromControls()
                         ' ReDim Preserve keeps the command byte at index 0 and leaves bytes 1 to
                         ' 63 zero for the packet builder.
                         ReDim Preserve laui8SendMessage(0 To 63)
                         BuildConfigPacket1(laui8SendMessage)
-                    Case &H3B
+                    Case GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_2
                         ReDim Preserve laui8SendMessage(0 To 63)
                         BuildConfigPacket2(laui8SendMessage)
 
-                    Case &H48
+                    Case GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_3
                         ReDim Preserve laui8SendMessage(0 To 63)
                         BuildConfigPacket3(laui8SendMessage)
 
-                    Case &H4A
+                    Case GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_4
                         ReDim Preserve laui8SendMessage(0 To 63)
                         BuildConfigPacket4(laui8SendMessage)
-                    Case &H4C
+                    Case GpShifterVocabulary.APPLICATION_USB_COMMAND__UPDATE_PARC_FERME_INFO
                         ReDim Preserve laui8SendMessage(0 To 63)
                         Dim lui16RiderNumber As UShort
                         lui16RiderNumber = CUInt(My.Forms.frmParcFermeInfo.updRiderNumber.Value)
@@ -523,16 +523,28 @@ Partial Public Class frmMain
                         End If
 
 
-                    Case &H3C
+                    Case GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_TO_FACTORY_DEFAULTS
                     ' These commands are sent as a single byte with no payload.
-                    Case &H3D, &H3F, &H41, &H47, &H49, &H4B, &H3E, &H40, &H42, &H46, &H44, &H45, &H43
+                    Case GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_ADC_CHIP,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__CLEAR_STORED_EVENT_LOG,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__AM_I_TALKING_TO_BOOT_LOADER,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CONFIG_DATA_PART_3,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CONFIG_DATA_PART_4,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__START_TCS_LEARNING_SESSION,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_STORED_EVENT_LOG,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_RUN_TIME_STATS,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__LET_ME_TALK_TO_BOOT_LOADER,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__ERASE_EEPROM,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__TURN_ON_DEVELOPMENT_LOGGING,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__TURN_OFF_DEVELOPMENT_LOGGING,
+                         GpShifterVocabulary.APPLICATION_USB_COMMAND__LOG_FIRMWARE_UPDATE
 
                     Case Else
 
                 End Select
 
             Else
-                laui8SendMessage(0) = &H31
+                laui8SendMessage(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_NEXT_PACKET
             End If
 
 

@@ -119,10 +119,10 @@ Partial Public Class frmMain
     Private Sub RequestDeviceConfig()
         ' Queue is first-in first-out, so these four read commands are dequeued in the order they
         ' are added here.
-        iDeviceCommandQueue.Enqueue(CByte(56))
-        iDeviceCommandQueue.Enqueue(CByte(57))
-        iDeviceCommandQueue.Enqueue(CByte(71))
-        iDeviceCommandQueue.Enqueue(CByte(73))
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CONFIG_DATA_PART_1)
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CONFIG_DATA_PART_2)
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CONFIG_DATA_PART_3)
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CONFIG_DATA_PART_4)
     End Sub
 
     Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadConfig.Click
@@ -138,11 +138,11 @@ Partial Public Class frmMain
         End If
 
         ' The lock boxes above are set before any write command is queued.
-        iDeviceCommandQueue.Enqueue(CByte(58))
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_1)
 
-        iDeviceCommandQueue.Enqueue(CByte(59))
-        iDeviceCommandQueue.Enqueue(CByte(72))
-        iDeviceCommandQueue.Enqueue(CByte(74))
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_2)
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_3)
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__ACCEPT_CONFIG_DATA_PART_4)
 
         ' Dirty is cleared once the writes are queued, not when the device confirms them.
         iboolDirty = False
@@ -157,20 +157,20 @@ Partial Public Class frmMain
         ' frmParcFermeInfo is the form's default instance, so iboolCanceled reflects the dialog
         ' just closed.
         If Not frmParcFermeInfo.iboolCanceled Then
-            iDeviceCommandQueue.Enqueue(CByte(76))
+            iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__UPDATE_PARC_FERME_INFO)
         End If
     End Sub
 
     Private Sub btnResetService_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetService.Click
-        iDeviceCommandQueue.Enqueue(CByte(53))
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_SERVICE_RUN_TIME)
     End Sub
 
     Private Sub btnResetMaxRpm_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetMaxRpm.Click
-        iDeviceCommandQueue.Enqueue(CByte(54))
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_MAX_RPM)
     End Sub
 
     Private Sub btnResetMaxSpeed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetMaxSpeed.Click
-        iDeviceCommandQueue.Enqueue(CByte(55))
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_MAX_SPEED)
     End Sub
 
 #End Region
@@ -295,7 +295,7 @@ Partial Public Class frmMain
             If Me.iHidDevice.CanCommunicate Then
                 'connected properly, so this update is meaningful
                 If Not IsNothing(Me.iDeviceCommandQueue) Then
-                    Me.iDeviceCommandQueue.Enqueue(CByte(48))
+                    Me.iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_INITIAL_DATA)
                 Else
                     ' Without a queue the 48 command cannot be sent, so the UI is set to the
                     ' disconnected state instead.
@@ -371,7 +371,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnReLearnRatios_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReLearnRatios.Click
-        iDeviceCommandQueue.Enqueue(CByte(52))
+        iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__START_LEARNING_MODE_OVER)
         Me.lblLearningPhaseMessage.Text = " "
     End Sub
 

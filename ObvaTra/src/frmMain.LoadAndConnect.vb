@@ -729,7 +729,7 @@ Partial Public Class frmMain
                 FirmwareUpdateTab_LogLine("Requesting Boot Loader await pending firmware update.")
             Else
                 FirmwareUpdateTab_LogLine("Querying Boot Loader if DalteRex GP Application is present.")
-                puiReportData(0) = &H88 'ask boot loader whether actual firmware is loaded...
+                puiReportData(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__IS_APPLICATION_PRESENT 'ask boot loader whether actual firmware is loaded...
                 iHidDevice.Write(puiReportData, lpiApplicationConfigurationReport) 'send the report, ask the answer
 
                 ' An unanswered reply leaves byte 0 at 0, which reads as no application present.
@@ -737,7 +737,7 @@ Partial Public Class frmMain
                 If lboolTalkingToGpApp Then
                     FirmwareUpdateTab_LogLine("DalteRex GP Application present.")
                     FirmwareUpdateTab_LogLine("Requesting Boot Loader give control to DalteRex GP Application.")
-                    puiReportData(0) = &H82 'Ask Boot Loader to fire up the loaded program!
+                    puiReportData(0) = GpShifterVocabulary.BOOT_LOADER_USB_COMMAND__JUMP_TO_APPLICATION_ENTRY_POINT 'Ask Boot Loader to fire up the loaded program!
                     '[must be in synch with BOOT_LOADER__LAUNCH_LOADED_APP #define in the firmware]
                     iHidDevice.Write(puiReportData, lpiApplicationConfigurationReport) 'send the report, ask the answer
 
@@ -801,7 +801,7 @@ Partial Public Class frmMain
                 'Enqueue a command to clear the Flash flags of a firmware update...
                 If iboolFirmwareUpdateActuallyTookPlace Then
                     iboolFirmwareUpdateActuallyTookPlace = False
-                    iDeviceCommandQueue.Enqueue(CByte(67))
+                    iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__LOG_FIRMWARE_UPDATE)
                 End If
 
                 'ONE TIME, on connect...

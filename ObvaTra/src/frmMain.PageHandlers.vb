@@ -256,13 +256,13 @@ Partial Public Class frmMain
     btnLog_ClearShiftersEventLog.Enabled = False
     btnClearDisplayedLog.Enabled = False
 
-    iDeviceCommandQueue.Enqueue(CByte(62))
+    iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_STORED_EVENT_LOG)
 
   End Sub
 
   Private Sub btnTerminateEventLoad_Click(sender As System.Object, e As System.EventArgs) Handles btnTerminateEventLoad.Click
     ' Tell the device to stop sending events...
-    iDeviceCommandQueue.Enqueue(CByte(27))
+    iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__CANCEL_CURRENT_OPERATION)
     ' Give the shifter a chance to receive and process the command above...
     Threading.Thread.Sleep(tmrGetGpShifterData.Interval * 5)
     'MUST now call "...StartBuildingDisplayedLog..." because this routine handles the processing of
@@ -335,9 +335,9 @@ Partial Public Class frmMain
   Private Sub ClearShiftersEvents()
     ' Which clear command is sent depends on the firmware type.
     If iboolFirmwareTypeIsRpmLimitingType = True Then
-      iDeviceCommandQueue.Enqueue(CByte(77))
+      iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__CLEAR_STORED_EVENT_LOG_RL_SECURED)
     Else
-      iDeviceCommandQueue.Enqueue(CByte(63))
+      iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__CLEAR_STORED_EVENT_LOG)
     End If
   End Sub
 
@@ -367,13 +367,13 @@ Partial Public Class frmMain
 #Region "--- Run-Time Statistics"
 
   Private Sub btnGetRunTimeStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetRunTimeStats.Click
-    iDeviceCommandQueue.Enqueue(CByte(50))
+    iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CPU_RUN_TIME_STATS_STRING_ONCE)
   End Sub
 
   Private Sub btnResetRunTimeStats_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetRunTimeStats.Click
     ' Queued in this order, the read follows the reset and shows the cleared figures.
-    iDeviceCommandQueue.Enqueue(CByte(64))
-    iDeviceCommandQueue.Enqueue(CByte(50))
+    iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_RUN_TIME_STATS)
+    iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__SEND_CPU_RUN_TIME_STATS_STRING_ONCE)
   End Sub
 
 #End Region '--- Run-Time Statistics"

@@ -372,7 +372,7 @@ Partial Public Class frmMain
 
             Thread.Sleep(300)
 
-            laMsgData(0) = &H46
+            laMsgData(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__ERASE_EEPROM
 
             Call iHidDevice.Write(laMsgData, laReadData)
 
@@ -391,7 +391,7 @@ Partial Public Class frmMain
 
             ' This command goes through the device command queue, whereas the hard reset writes
             ' directly. The configuration is requested right after.
-            iDeviceCommandQueue.Enqueue(CByte(60))
+            iDeviceCommandQueue.Enqueue(GpShifterVocabulary.APPLICATION_USB_COMMAND__RESET_TO_FACTORY_DEFAULTS)
             Me.RequestDeviceConfig()
         End If
 
