@@ -58,7 +58,7 @@ Public Class FirmwareTargetDevices
     Public iUnknownType As FirmwareTargetDevice = New FirmwareTargetDevice("Unknown Target Device", &HFFUI)
     Public Sub New()
         MyBase.New(1)
-        Me.Add(New FirmwareTargetDevice("Vortex Gear Unit", &HF48UI))
+        Me.Add(New FirmwareTargetDevice("Vortex Gear Unit", GpShifterFirmwareInfo.GP_SHIFTER__EXPECTED_TARGET_DEVICE_PRODUCT_ID))
     End Sub
     ''' <summary>
     ''' Looks up by ID, not by index, and the first match wins. With no match it returns

@@ -28,7 +28,7 @@ Public Class GpShifterFirmwareInfo
     Public Const GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_TIMESTAMP As UInt32 = GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__FIRMWARE_INFO_INFO_BASE + 12UI
     Public Const GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_BUILD_NUMBER As UInt32 = GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__FIRMWARE_INFO_INFO_BASE + 16UI
     ''' <summary>
-    ''' Same value as the only entry in FirmwareTargetDevices. Keep the two in step.
+    ''' The ID of the only entry in FirmwareTargetDevices.
     ''' </summary>
     Public Const GP_SHIFTER__EXPECTED_TARGET_DEVICE_PRODUCT_ID As UInt32 = &HF48UI
 

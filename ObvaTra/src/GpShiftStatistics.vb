@@ -21,7 +21,7 @@ Public Class GpShiftStatistics
   ''' <summary>
   ''' Rows are the initiating gear 0 to 6 and columns are the shift duration 0 to 127.
   ''' </summary>
-  Public iuiaBreakdownOfHmssShiftCounts(6, 127) As UInteger
+  Public iuiaBreakdownOfHmssShiftCounts(iuiMaxInitiatingGear, 127) As UInteger
   Public iuiFirstBreakdownRowWithData As UInteger
   Public iuiLastBreakdownRowWithData As UInteger
   Public iuiInitiatingGear As UInteger
@@ -41,7 +41,7 @@ Public Class GpShiftStatistics
     iuiaHmssAnalogShiftCountsByGear = {0, 0, 0, 0, 0, 0, 0}
     iuiaHmssDigitalShiftCountsByGear = {0, 0, 0, 0, 0, 0, 0}
     iuiaSuccessfulShiftCountsByGear = {0, 0, 0, 0, 0, 0, 0}
-    For liusGear = 0 To 6
+    For liusGear = 0 To iuiMaxInitiatingGear
       For liusJ = 0 To 127
         iuiaBreakdownOfHmssShiftCounts(liusGear, liusJ) = 0
       Next

@@ -7,7 +7,7 @@ Public Class GpShifterHexFile
     Public WithEvents iFirmwareInfo As GpFirmwareInfo.GpShifterFirmwareInfo
 
 
-    Private Const iui32Pic32PhysicalAddress_FirmwareInfo As UInt32 = &H1D01_FFE0UI
+    Private Const iui32Pic32PhysicalAddress_FirmwareInfo As UInt32 = GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__FIRMWARE_INFO_INFO_BASE
     ''' <summary>
     ''' Integer divide then multiply rounds down to a page boundary. With &amp;H1000-byte pages,
     ''' &amp;H1D01FFE0 gives &amp;H1D01F000.

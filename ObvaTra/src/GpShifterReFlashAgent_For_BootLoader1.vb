@@ -263,14 +263,14 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
                         ' Exit Do leaves only the window loop; the nonzero result is seen again
                         ' below and the page is retried.
-                        If aShifterUsb.iiLastUsbReadResult <> 0 Then Exit Do
+                        If aShifterUsb.iiLastUsbReadResult <> GpShifterUSB.LAST_USB_READ_RESULT__OK Then Exit Do
                         Array.Copy(lbyaReadArray, 4, abaPageBuffer, 0, 60)
 
                     Case 1 To 16
 
                         aShifterUsb.GenericWriteByteArrayToDevice(aForm, lbyaWriteArray, lbyaReadArray)
 
-                        If aShifterUsb.iiLastUsbReadResult <> 0 Then Exit Do
+                        If aShifterUsb.iiLastUsbReadResult <> GpShifterUSB.LAST_USB_READ_RESULT__OK Then Exit Do
                         ' Window N lands at N × 60, so window 16 fills bytes 960 to 1019.
                         Array.Copy(lbyaReadArray, 4, abaPageBuffer, lbyWindowIndex * 60, 60)
 
@@ -278,7 +278,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
                         aShifterUsb.GenericWriteByteArrayToDevice(aForm, lbyaWriteArray, lbyaReadArray)
 
-                        If aShifterUsb.iiLastUsbReadResult <> 0 Then Exit Do
+                        If aShifterUsb.iiLastUsbReadResult <> GpShifterUSB.LAST_USB_READ_RESULT__OK Then Exit Do
                         ' Only 8 bytes of the last window are kept, bytes 1020 to 1027: the last 4
                         ' page bytes and the 4 CRC bytes for a 1024-byte page.
                         Array.Copy(lbyaReadArray, 4, abaPageBuffer, lbyWindowIndex * 60, 8)
@@ -301,7 +301,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
             'A fully successful read terminates this loop
             '------------------------------------------------------------------------------
-            If aShifterUsb.iiLastUsbReadResult = 0 Then
+            If aShifterUsb.iiLastUsbReadResult = GpShifterUSB.LAST_USB_READ_RESULT__OK Then
 
                 'Retrieve the CRC that we sent when writing this page...
                 luiCrc32Value = abaPageBuffer(aHexFile.qui32Pic32ProgramMemoryPageSizeInBytes + 3)
@@ -593,7 +593,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
                 ' cannot be taken for this one.
                 Select Case aShifterUsb.iiLastUsbReadResult
 
-                    Case 1
+                    Case GpShifterUSB.LAST_USB_READ_RESULT__TIMEOUT
 
                         'Usb comms failed
                         lboolDeviceReflashFailure = True
@@ -655,7 +655,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
 
                 Select Case aShifterUsb.iiLastUsbReadResult
 
-                    Case 1
+                    Case GpShifterUSB.LAST_USB_READ_RESULT__TIMEOUT
 
                         'Usb comms failed
                         lboolDeviceReflashFailure = True
@@ -946,7 +946,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
             ' Patches the loaded hex file when the file is firmware type 2 and the device's boot
             ' loader does not accept type 2. This runs whether or not the update goes ahead, even
             ' after the user declined.
-            lobjActualHexFile.SetInstructionAtDeviceAddress(&H1D01FFE4UI, 1)
+            lobjActualHexFile.SetInstructionAtDeviceAddress(GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_FIRMWARE_TYPE, 1)
 
         End If
 

@@ -150,7 +150,7 @@ Public Class GpShifterUSB
         If (iboolTalkingToBootLoader = True) Then
             If (GetProcessorIdAndSiliconRevision(aForm) = True) Then
                 Select Case iui32ProcessorID
-                    Case &H4D00053 '80740435, i.e. Hi Tech PIC 32
+                    Case GpShifterVocabulary.PROCESSOR_ID__PIC32MX250F128B '80740435, i.e. Hi Tech PIC 32
                         ' The revision is the top 4 bits of the raw ID, so 0 to 15; only 1
                         ' gets the letter form, other values show as plain decimal.
                         If (iui32ProcessorSiliconRevision = 1UI) Then
@@ -176,13 +176,13 @@ Public Class GpShifterUSB
                     lboolRetVal = False
                     If (GetDeviceType(aForm) = True) Then
                         Select Case iiAttachedDevice
-                            Case 1
+                            Case GpShifterVocabulary.DEVICE_TYPE__GP_SHIFTER
                                 RaiseEvent DeviceIdentified("ELBELIA Quickshifter GP")
                             Case Else
                                 RaiseEvent DeviceIdentified("Unrecognized")
-                                ' CByte(1).ToString gives "1", matching the only accepted
+                                ' DEVICE_TYPE__GP_SHIFTER.ToString gives "1", matching the only accepted
                                 ' type.
-                                RaiseEvent ShifterUsbError(14, "Unrecognized device type.  Expected ELBELIA Quickshifter GP (" & CByte(1).ToString & ").  Found device type [" & iiAttachedDevice.ToString & "] instead.")
+                                RaiseEvent ShifterUsbError(14, "Unrecognized device type.  Expected ELBELIA Quickshifter GP (" & GpShifterVocabulary.DEVICE_TYPE__GP_SHIFTER.ToString & ").  Found device type [" & iiAttachedDevice.ToString & "] instead.")
                                 RaiseEvent ShifterUsbNoDeviceFound()
                                 Exit Function
                         End Select
@@ -409,23 +409,23 @@ Public Class GpShifterUSB
         Dim lui32FirmwareVersionInfo As UInt32
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFE0UI, lui32TargetDevice)
+            lboolRetVal = GetInstructionAtAddress(aForm, GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_TARGET_DEVICE, lui32TargetDevice)
         End If
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFE4UI, lui32SoftwareType)
+            lboolRetVal = GetInstructionAtAddress(aForm, GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_FIRMWARE_TYPE, lui32SoftwareType)
         End If
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFE8UI, lui32FirmwareVersionInfo)
+            lboolRetVal = GetInstructionAtAddress(aForm, GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_VERSION, lui32FirmwareVersionInfo)
         End If
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFECUI, lui32FirmwareBuildTimestamp)
+            lboolRetVal = GetInstructionAtAddress(aForm, GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_TIMESTAMP, lui32FirmwareBuildTimestamp)
         End If
 
         If (lboolRetVal = True) Then
-            lboolRetVal = GetInstructionAtAddress(aForm, &H1D01FFF0UI, lui32BuildNumber)
+            lboolRetVal = GetInstructionAtAddress(aForm, GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_BUILD_NUMBER, lui32BuildNumber)
         End If
 
         If (lboolRetVal = True) Then

@@ -204,24 +204,24 @@ Partial Public Class frmMain
     ' Codes 0 to 7 follow the listed rates from fastest to slowest. If none is checked, 1M (code
     ' 0) is stored and its button is checked.
     If rbCanBaudRate_1M.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 0
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__1M
     ElseIf rbCanBaudRate_625k.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 1
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__625K
     ElseIf rbCanBaudRate_500k.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 2
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__500K
     ElseIf Me.rbCanBaudRate_250k.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 3
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__250K
     ElseIf Me.rbCanBaudRate_125k.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 4
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__125K
     ElseIf Me.rbCanBaudRate_50k.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 5
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__50K
     ElseIf Me.rbCanBaudRate_20k.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 6
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__20K
     ElseIf Me.rbCanBaudRate_12_5k.Checked Then
-      iShifterConfigData.iui8CanBaudRate = 7
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__12_5K
     Else
       rbCanBaudRate_1M.Checked = True
-      iShifterConfigData.iui8CanBaudRate = 0
+      iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__1M
     End If
 
     If rbCanIdentifierLength_11Bit.Checked Then

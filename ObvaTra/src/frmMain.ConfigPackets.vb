@@ -211,7 +211,7 @@ Partial Public Class frmMain
 
         ' B(8) is the packet number: 0 to 3 for packets 1 to 4. Data starts at B(9) in every
         ' packet.
-        B(8) = 0
+        B(8) = ienumUsbOtherDataTypes.CONFIG_DATA_PART_1
         Dim bTemp As Byte
         bTemp = 0
         If iShifterConfigData.iboolShiftOnPositiveForce Then
@@ -369,7 +369,7 @@ Partial Public Class frmMain
         Dim bTemp As Byte
 
         B(0) = 59 ' &h3B. ":" doesn't show up in serial monitor. ";" does.
-        B(8) = 1
+        B(8) = ienumUsbOtherDataTypes.CONFIG_DATA_PART_2
         Dim intIndex As UInteger = 9
         For intK As UInteger = 0 To 7
             Call iBBM.WriteLittleEndian_UI16_ToArrayAtIndex(iShifterConfigData.iaShiftCriteria(intK).iui16DurationInMilliseconds, B, intIndex) ' B(9), B(10), ..., B(23), B(24).
@@ -409,7 +409,7 @@ Partial Public Class frmMain
 
     Private Sub BuildConfigPacket3(ByRef B() As Byte)
         B(0) = 72 ' &h48. ":" doesn't show up in serial monitor. ";" does.
-        B(8) = 2
+        B(8) = ienumUsbOtherDataTypes.CONFIG_DATA_PART_3
 
         Dim intIndex As UInteger = 9
 
@@ -461,7 +461,7 @@ Partial Public Class frmMain
 
     Private Sub BuildConfigPacket4(ByRef B() As Byte)
         B(0) = 74 ' &h4A. ":" doesn't show up in serial monitor. ";" does.
-        B(8) = 3
+        B(8) = ienumUsbOtherDataTypes.CONFIG_DATA_PART_4
 
         Dim intIndex As UInteger = 9
         ' Must mirror ExtractConfigDataFromUsbConfigPacket4 byte for byte.

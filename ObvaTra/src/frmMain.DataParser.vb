@@ -779,16 +779,16 @@ Partial Public Class frmMain
                 ui8ConfigDataType = abaResultArray(8)
 
                 Select Case ui8ConfigDataType
-                    Case 0
+                    Case ienumUsbOtherDataTypes.CONFIG_DATA_PART_1
                         ExtractConfigDataFromUsbConfigPacket1(abaResultArray, False)
 
-                    Case 1
+                    Case ienumUsbOtherDataTypes.CONFIG_DATA_PART_2
                         ExtractConfigDataFromUsbConfigPacket2(abaResultArray, False)
 
-                    Case 2
+                    Case ienumUsbOtherDataTypes.CONFIG_DATA_PART_3
                         ExtractConfigDataFromUsbConfigPacket3(abaResultArray, False)
 
-                    Case 3
+                    Case ienumUsbOtherDataTypes.CONFIG_DATA_PART_4
                         ' The fourth configuration packet is taken as the last one; only after it
                         ' are all values pushed into the controls.
                         ExtractConfigDataFromUsbConfigPacket4(abaResultArray, False)

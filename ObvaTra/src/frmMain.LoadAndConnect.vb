@@ -767,7 +767,7 @@ Partial Public Class frmMain
                     iGpShifterUSB.iboolTalkingToBootLoader = True
                     iGpShifterUSB.GetBootLoaderVersion(Me) '"Me" enables LogLine
                     ' The version is logged only when the last read result is 0.
-                    If iGpShifterUSB.iiLastUsbReadResult = 0 Then
+                    If iGpShifterUSB.iiLastUsbReadResult = GpShifterUSB.LAST_USB_READ_RESULT__OK Then
                         FirmwareUpdateTab_LogLine("Connected to Boot Loader version " & iGpShifterUSB.ibBootLoaderVersionMajor.ToString() & "." & _
                                                        iGpShifterUSB.ibBootLoaderVersionMinor.ToString() & ".")
                         FirmwareUpdateTab_LogLine("Awaiting user selection of hex file for firmware update.")

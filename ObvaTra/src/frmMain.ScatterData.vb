@@ -378,32 +378,32 @@ Partial Public Class frmMain
         Select Case iShifterConfigData.iui8CanBaudRate
             ' Codes 0 to 7 select 1M down to 12.5k. Any other code is stored back as 0, which is
             ' 1M.
-            Case 0
+            Case ienumCanBaudRates.CAN_BAUD_RATE__1M
                 rbCanBaudRate_1M.Checked = True
 
-            Case 1
+            Case ienumCanBaudRates.CAN_BAUD_RATE__625K
                 rbCanBaudRate_625k.Checked = True
 
-            Case 2
+            Case ienumCanBaudRates.CAN_BAUD_RATE__500K
                 rbCanBaudRate_500k.Checked = True
 
-            Case 3
+            Case ienumCanBaudRates.CAN_BAUD_RATE__250K
                 rbCanBaudRate_250k.Checked = True
 
-            Case 4
+            Case ienumCanBaudRates.CAN_BAUD_RATE__125K
                 rbCanBaudRate_125k.Checked = True
 
-            Case 5
+            Case ienumCanBaudRates.CAN_BAUD_RATE__50K
                 rbCanBaudRate_50k.Checked = True
 
-            Case 6
+            Case ienumCanBaudRates.CAN_BAUD_RATE__20K
                 rbCanBaudRate_20k.Checked = True
 
-            Case 7
+            Case ienumCanBaudRates.CAN_BAUD_RATE__12_5K
                 rbCanBaudRate_12_5k.Checked = True
 
             Case Else
-                iShifterConfigData.iui8CanBaudRate = 0
+                iShifterConfigData.iui8CanBaudRate = ienumCanBaudRates.CAN_BAUD_RATE__1M
 
                 rbCanBaudRate_1M.Checked = True
 
@@ -488,27 +488,27 @@ Partial Public Class frmMain
                 Select Case aChkBx.Tag
                     ' One group checkbox sets every event bit listed for its group.
                     Case "EVENT STARTED"
-                        Call SetCanEventBit(3UI)
-                        Call SetCanEventBit(43UI)
-                        Call SetCanEventBit(5UI)
-                        Call SetCanEventBit(8UI)
-                        Call SetCanEventBit(78UI)
-                        Call SetCanEventBit(76UI)
-                        Call SetCanEventBit(88UI)
-                        Call SetCanEventBit(90UI)
-                        Call SetCanEventBit(89UI)
-                        Call SetCanEventBit(91UI)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_1_SHIFT_STARTED)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_2_BLIP_CUT_STARTED)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_3_BLIP_NOCUT_STARTED)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_4_TC_ACTIVE)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_1_SHIFT_STARTED_FOR_LEAF_SPRING_CONFIGURATION)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_3_BLIP_STARTED_FOR_LEAF_SPRING_CONFIGURATION)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_15_UP_SHIFT_STARTED_FOR_LEAF_SPRING_CONFIG)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_17_DOWN_SHIFT_STARTED_FOR_LEAF_SPRING_CONFIG)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_16_NEUTRAL_TO_GEAR_STARTED_FOR_LS_CONFIG)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_18_GEAR_TO_NEUTRAL_STARTED_FOR_LS_CONFIG)
 
                     Case "EVENT ENDED"
-                        Call SetCanEventBit(4UI)
-                        Call SetCanEventBit(44UI)
-                        Call SetCanEventBit(79UI)
-                        Call SetCanEventBit(77UI)
-                        Call SetCanEventBit(52UI)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_5_SHIFT_ENDED)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_6_BLIP_CUT_ENDED)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_19_UP_SHIFT_ENDED_FOR_LEAF_SPRING_CONFIG)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_20_DOWN_SHIFT_ENDED_FOR_LEAF_SPRING_CONFIG)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_7_TC_INACTIVE)
 
                     Case "EVENT INFO"
                         ' This handles three checkbox bits, but they're all the same bit number, so one call should suffice.
-                        Call SetCanEventBit(49UI)
+                        Call SetCanEventBit(ienumCanEventNumber.CAN_EVENT_8_TC_INFO)
                     ' Any other tag sets nothing.
                     Case Else
                         ' No further action.
