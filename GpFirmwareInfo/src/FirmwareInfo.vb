@@ -28,14 +28,14 @@ Public Class FirmwareInfo
         Dim loFirmwareTypes As FirmwareTypes = New FirmwareTypes()
         ' qItemWithID matches by ID, not by position. No target device has ID 0, so this yields
         ' the unknown entry.
-        Me.iFirmwareTargetDevice = loTargetDevices.qItemWithID(CUInt(0))
+        Me.iFirmwareTargetDevice = loTargetDevices.qItemWithID(0UI)
         ' ID 0 matches the boot loader entry in FirmwareTypes.
-        Me.iFirmwareType = loFirmwareTypes.qItemWithID(CUInt(0))
-        Me.iFirmwareVersion = New FirmwareVersion(CUInt(0))
+        Me.iFirmwareType = loFirmwareTypes.qItemWithID(0UI)
+        Me.iFirmwareVersion = New FirmwareVersion(0UI)
         ' Zero decodes to 2012/01/01 00:00 and reads back as 0, so ToStringWithTimestamp leaves it
         ' out.
-        Me.iFirmwareTimestamp = New FirmwareTimestamp(CUInt(0))
-        Me.iFirmwareBuildNumber = New FirmwareBuildNumber(CUInt(0))
+        Me.iFirmwareTimestamp = New FirmwareTimestamp(0UI)
+        Me.iFirmwareBuildNumber = New FirmwareBuildNumber(0UI)
     End Sub
     Public Sub Initialize(ByVal aui32TargetDevice As UInt32, ByVal aui32FirmwareType As UInt32, _
                             ByVal aui32FirmwareVersionInfo As UInt32, ByVal aui32FirmwareTimestamp As UInt32, _

@@ -143,8 +143,7 @@ Partial Public Class FirmwareTimestamp
             Dim lui32RawDay As UInt32 = CType(idtTime.Day - 1, UInt32) : lui32RawDay = lui32RawDay << 11
             Dim lui32Hour As UInt32 = CType(idtTime.Hour, UInt32) : lui32Hour = lui32Hour << 6
             Dim lui32Minute As UInt32 = CType(idtTime.Minute, UInt32)
-            Dim lReturnValue As UInt32 = lui32RawYear Or lui32RawMonth Or lui32RawDay Or lui32Hour Or lui32Minute
-            Return lReturnValue
+            Return lui32RawYear Or lui32RawMonth Or lui32RawDay Or lui32Hour Or lui32Minute
         End Get
         Set(ByVal aui32Value As UInt32)
             ' Any word of 0xFFFFFF or more becomes 0, that is 2012/01/01 00:00. This leaves at
@@ -234,14 +233,14 @@ Public Class FirmwareType
             If (Me.isSubtype.Length > 0) Then
                 Return Me.isBaseName + " " + Me.isSubtype
             Else
-                Return CStr(Me.isBaseName.Clone())
+                Return Me.isBaseName
             End If
         End Get
     End Property
 
     Public ReadOnly Property Subtype() As String
         Get
-            Return CStr(Me.isSubtype.Clone())
+            Return Me.isSubtype
         End Get
     End Property
 

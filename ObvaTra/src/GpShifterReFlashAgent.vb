@@ -22,7 +22,7 @@ Public MustInherit Class GpShifterReFlashAgent
 
 
 #Region "Abstract Methods"
-  Public MustOverride Function AttemptPageRead(ByRef aForm As frmMain, ByVal aShifterUsb As GpShifterUSB, ByVal auiPic24Addr As UInt32, ByRef abaTargetBytes() As Byte, ByRef aHexFile As GpShifterHexFile) As Boolean
+  Public MustOverride Function AttemptPageRead(ByRef aForm As frmMain, ByVal aShifterUsb As GpShifterUSB, ByVal auiDevicePhysAddr As UInt32, ByRef abaTargetBytes() As Byte, ByRef aHexFile As GpShifterHexFile) As Boolean
 
   Public MustOverride Sub ReFlash(ByRef aForm As frmMain, ByVal aShifterUsb As GpShifterUSB, ByVal aHexFile As GpShifterHexFile, ByVal aboolConfirm As Boolean)
 #End Region
@@ -107,7 +107,7 @@ Public MustInherit Class GpShifterReFlashAgent
 
         ' A loader limited to application firmware rejects any HEX file whose type is not
         ' Application. Other loaders also take full files.
-        If (aShifterUsb.ibBootLoaderWillAcceptFirmwareType = GpShifterUSB.eBootLoaderAppFirmwareRestriction.ApplicationFirmwareOnly) And ((CType(aHexFile.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo)).iFirmwareType.ID <> GpFirmwareInfo.FirmwareInfo.ceFirmwareInApplicableType.Application) Then
+        If (aShifterUsb.ibBootLoaderWillAcceptFirmwareType = GpShifterUSB.eBootLoaderAppFirmwareRestriction.ApplicationFirmwareOnly) And (aHexFile.iFirmwareInfo.iFirmwareType.ID <> GpFirmwareInfo.FirmwareInfo.ceFirmwareInApplicableType.Application) Then
           lboolBootLoaderRestrictionOk = False
         End If
 
@@ -141,25 +141,25 @@ Public MustInherit Class GpShifterReFlashAgent
     Dim lsbMessage As New StringBuilder(256)
 
     lsbMessage.Append("You are about to load firmware version [")
-    lsbMessage.Append(CType(aHexFile.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).ToString)
+    lsbMessage.Append(aHexFile.iFirmwareInfo.ToString)
     lsbMessage.AppendLine("],")
     ' A device firmware type ID of 0 leaves out the overwriting line and the type mismatch
     ' caution below.
-    If CType(aShifterUsb.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).iFirmwareType.ID <> 0UL Then
+    If aShifterUsb.iFirmwareInfo.iFirmwareType.ID <> 0UL Then
       lsbMessage.Append("overwriting firmware version [")
-      lsbMessage.Append(CType(aShifterUsb.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).ToString)
+      lsbMessage.Append(aShifterUsb.iFirmwareInfo.ToString)
       lsbMessage.AppendLine("].")
     End If
 
     lsbMessage.AppendLine("")
     ' This downgrade caution compares versions even when the device type ID is 0.
-    If CType(aHexFile.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).iFirmwareVersion.VersionInfo < CType(aShifterUsb.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).iFirmwareVersion.VersionInfo Then
+    If aHexFile.iFirmwareInfo.iFirmwareVersion.VersionInfo < aShifterUsb.iFirmwareInfo.iFirmwareVersion.VersionInfo Then
       lsbMessage.AppendLine("Caution:   a later version of firmware in ELBELIA Quickshifter GP will be overwritten.")
       lsbMessage.AppendLine("")
     End If
 
-    If (CType(aShifterUsb.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).iFirmwareType.ID) <> 0UL AndAlso (CType(aHexFile.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).iFirmwareType.ID <> (CType(aShifterUsb.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).iFirmwareType.ID)) Then  '<-- Related to the above message, but only warn on a mismatch of a valid type which will be overwritten.
-      lsbMessage.AppendLine("Caution:   firmware type [" & CType(aHexFile.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo).iFirmwareType.Name & "] will overwrite type [" & (CType(aShifterUsb.iFirmwareInfo, GpFirmwareInfo.FirmwareInfo)).iFirmwareType.Name & "].")
+    If (aShifterUsb.iFirmwareInfo.iFirmwareType.ID) <> 0UL AndAlso (aHexFile.iFirmwareInfo.iFirmwareType.ID <> (aShifterUsb.iFirmwareInfo.iFirmwareType.ID)) Then  '<-- Related to the above message, but only warn on a mismatch of a valid type which will be overwritten.
+      lsbMessage.AppendLine("Caution:   firmware type [" & aHexFile.iFirmwareInfo.iFirmwareType.Name & "] will overwrite type [" & aShifterUsb.iFirmwareInfo.iFirmwareType.Name & "].")
       lsbMessage.AppendLine("")
     End If
 

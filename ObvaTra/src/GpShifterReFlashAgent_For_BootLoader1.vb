@@ -13,7 +13,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
     ''' filled by GenerateCrc32LookupTable.
     ''' </summary>
     Protected iui32aCRC32Table(256) As UInt32
-    Protected lboolCrc32LookupTableGenerated As Boolean = False
+    Protected iboolCrc32LookupTableGenerated As Boolean = False
     ''' <summary>
     ''' 18 windows cover one framed page. On write they carry 17 × 60 + 12 = 1032 bytes (address,
     ''' page, CRC); on read-back they carry 17 × 60 + 8 = 1028 bytes (page, CRC).
@@ -29,7 +29,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
     ''' <summary>
     ''' Builds the table for the reflected (least significant bit first) CRC-32.
     ''' GetCRC32FromByteArray reads iui32aCRC32Table without checking
-    ''' lboolCrc32LookupTableGenerated, so this must run before the first CRC is taken.
+    ''' iboolCrc32LookupTableGenerated, so this must run before the first CRC is taken.
     ''' </summary>
     Public Sub GenerateCrc32LookupTable()
         'DESCRIPTION
@@ -112,7 +112,7 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
             iui32aCRC32Table(lbyIndex) = lui32Remainder
         Next lbyIndex
 
-        Me.lboolCrc32LookupTableGenerated = True
+        Me.iboolCrc32LookupTableGenerated = True
 
     End Sub
 
@@ -879,7 +879,6 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
                                 ByVal aboolConfirm As Boolean)
 
         Dim lboolTechnicallyGoodToContinue As Boolean
-        Dim lobjActualHexFile As GpShifterHexFile
         Dim lobjConfirmationDialogResponse As System.Windows.Forms.DialogResult
         Dim lui32BytesWrittenSoFar As UInt32
         Dim lui32PercentComplete As UInt32
@@ -888,7 +887,6 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
         lui32BytesWrittenSoFar = 0
         lui32PercentComplete = 0
         lboolUserCancelled = False
-        lobjActualHexFile = aHexFile
 
         '-------------------------------------------------------------------
         '-------------------------------------------------------------------
@@ -941,12 +939,12 @@ Public Class GpShifterReFlashAgent_For_BootLoader1
         '* * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * * *
 
         'change 3/14/2013 - convert hex file jump vector source to HID
-        If (aShifterUsb.ibBootLoaderWillAcceptFirmwareType <> 2) And (lobjActualHexFile.iFirmwareInfo.iFirmwareType.ID = 2) Then
+        If (aShifterUsb.ibBootLoaderWillAcceptFirmwareType <> 2) And (aHexFile.iFirmwareInfo.iFirmwareType.ID = 2) Then
 
             ' Patches the loaded hex file when the file is firmware type 2 and the device's boot
             ' loader does not accept type 2. This runs whether or not the update goes ahead, even
             ' after the user declined.
-            lobjActualHexFile.SetInstructionAtDeviceAddress(GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_FIRMWARE_TYPE, 1)
+            aHexFile.SetInstructionAtDeviceAddress(GpFirmwareInfo.GpShifterFirmwareInfo.GP_SHIFTER__PROGRAM_MEMORY_PHYS_ADDRESS__APP_INFO_FIRMWARE_TYPE, 1)
 
         End If
 

@@ -82,7 +82,7 @@ Public MustInherit Class IntelHexFile
         Return
       End If
 
-      Dim lui32Offset As UInt32 = CUInt(qui16Assembled16BitValue(lbaRecord(1), lbaRecord(2)))
+      Dim lui32Offset As UInt32 = qui16Assembled16BitValue(lbaRecord(1), lbaRecord(2))
       Select Case lbaRecord(3)
         Case &H0
           For liByte As Integer = 0 To lbaRecord(0) - 1

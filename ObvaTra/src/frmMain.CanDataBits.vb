@@ -87,7 +87,6 @@ Partial Public Class frmMain
     End Sub
 
     Private Function qboolCanEventBit(ByVal auiEventNumber As UInt32) As Boolean
-        Dim qboolBitValue As Boolean
         Dim aui32BitPosition As UInt32
         Dim ui32VectorNumber As UInt32
         Dim ui32Vector As UInt32
@@ -97,8 +96,7 @@ Partial Public Class frmMain
         ui32Vector = iShifterConfigData.iui32aCanEventSelectionBitVector(ui32VectorNumber)
 
         ' The 1 is made UInt32 so the shift and mask stay unsigned up to bit 31.
-        qboolBitValue = IIf((ui32Vector And (CType(1, UInt32) << aui32BitPosition)) = 0, False, True)
-        Return qboolBitValue
+        Return IIf((ui32Vector And (CType(1, UInt32) << aui32BitPosition)) = 0, False, True)
     End Function
 
     Private Sub PopulateCanDataCheckbox(ByVal aChkBx As CheckBox, ByVal aboolIsRealTimeData As Boolean)

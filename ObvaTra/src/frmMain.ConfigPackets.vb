@@ -294,7 +294,7 @@ Partial Public Class frmMain
         If iShifterConfigData.iboolFastGearsOn Then
             bTemp = bTemp Or 128
         End If
-        B(12) = CByte(bTemp)
+        B(12) = bTemp
 
         Dim intIndex As UInteger = 13
         iBBM.WriteLittleEndian_UI32_ToArrayAtIndex(iShifterConfigData.iuiGearCount, B, intIndex) ' B(13) 
@@ -393,7 +393,7 @@ Partial Public Class frmMain
             End If
             B(intIndex) = bTemp
             intIndex += 1
-            B(intIndex) = CByte(iShifterConfigData.iaHmssSettingsByGear(intK).iui8HmssAdditionalKillTime)
+            B(intIndex) = iShifterConfigData.iaHmssSettingsByGear(intK).iui8HmssAdditionalKillTime
             intIndex += 1
         Next intK
 
@@ -419,7 +419,7 @@ Partial Public Class frmMain
         If iShifterConfigData.iboolCanExtendedIdentifier Then
             bTemp = bTemp Or 8
         End If
-        bTemp = bTemp Or CByte(iShifterConfigData.iui8CylinderCount << 4)
+        bTemp = bTemp Or (iShifterConfigData.iui8CylinderCount << 4)
         If iShifterConfigData.iboolWaitForTweenSparksForShift Then
             bTemp = bTemp Or 128
         End If

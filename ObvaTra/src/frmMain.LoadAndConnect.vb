@@ -11,12 +11,9 @@ Partial Public Class frmMain
         'Returns ProductVersion without its last (revision) number, e.g. "3.1.6".
         '********************************************************************************
         Dim iiPeriodLocation As Integer
-        Dim lstrVersion As String
 
         iiPeriodLocation = ProductVersion.LastIndexOf("."c)
-        lstrVersion = ProductVersion.Substring(0, iiPeriodLocation)
-
-        qsApplicationVersionString = lstrVersion
+        qsApplicationVersionString = ProductVersion.Substring(0, iiPeriodLocation)
 
     End Function
 

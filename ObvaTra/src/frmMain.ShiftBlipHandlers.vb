@@ -830,9 +830,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function qsLastWordReplacedWith(ByRef aStr As String, ByRef asNewLastWord As String)
         Dim liIndexOfLastSpace As Integer = aStr.LastIndexOf(" "c)
-        Dim lStr As String = aStr.Substring(0, liIndexOfLastSpace + 1) & asNewLastWord
 
-        Return lStr
+        Return aStr.Substring(0, liIndexOfLastSpace + 1) & asNewLastWord
     End Function
 
     Private Sub rbOutput1Function_xxx_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) _
