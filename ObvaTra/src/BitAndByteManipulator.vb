@@ -55,10 +55,10 @@ Public Class BitAndByteManipulator
 		Dim iShift As Integer
 		iShift = aiByteNo << 3
 
-		Dim ui32Mask As UInt32
-		ui32Mask = aui32Val >> iShift
+		Dim ui32Shifted As UInt32
+		ui32Shifted = aui32Val >> iShift
 
-		b = CType(ui32Mask And &HFF, Byte)
+		b = CType(ui32Shifted And &HFF, Byte)
 
 		Return b
 	End Function

@@ -29,8 +29,8 @@ Public Class GpShiftStatistics
   Public iuiEventNumberWhereLastShiftWasCompleted As UInteger
 
   Public Sub Clear()
-    Dim liusGear As UInteger
-    Dim liusJ As UInteger
+    Dim liuiGear As UInteger
+    Dim liuiDuration As UInteger
 
     iuiShiftCount = 0
     iuiHmssShiftCount = 0
@@ -41,9 +41,9 @@ Public Class GpShiftStatistics
     iuiaHmssAnalogShiftCountsByGear = {0, 0, 0, 0, 0, 0, 0}
     iuiaHmssDigitalShiftCountsByGear = {0, 0, 0, 0, 0, 0, 0}
     iuiaSuccessfulShiftCountsByGear = {0, 0, 0, 0, 0, 0, 0}
-    For liusGear = 0 To iuiMaxInitiatingGear
-      For liusJ = 0 To 127
-        iuiaBreakdownOfHmssShiftCounts(liusGear, liusJ) = 0
+    For liuiGear = 0 To iuiMaxInitiatingGear
+      For liuiDuration = 0 To 127
+        iuiaBreakdownOfHmssShiftCounts(liuiGear, liuiDuration) = 0
       Next
     Next
     ' The bounds start inverted so the first recorded duration sets both of them. While first is

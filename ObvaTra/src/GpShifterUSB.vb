@@ -582,17 +582,17 @@ Public Class GpShifterUSB
     ''' </summary>
     Public Sub RequestToTalkToBootLoaderWithDelay(ByRef aForm As frmMain)
         Dim liWaitCounter As Integer
-        Dim lsBytesToSend(0) As Byte
+        Dim lbyteBytesToSend(0) As Byte
         Dim lbyteBytesReadIn(1) As Byte
 
         iboolTalkingToBootLoader = False
 
         '1.  Send query as to whether or not I'm connected to a boot loader.
-        lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__AM_I_TALKING_TO_BOOT_LOADER
+        lbyteBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__AM_I_TALKING_TO_BOOT_LOADER
 
         '-----------------------------------
         'Write to USB.
-        GenericWriteByteArrayToDevice(aForm, lsBytesToSend, lbyteBytesReadIn)
+        GenericWriteByteArrayToDevice(aForm, lbyteBytesToSend, lbyteBytesReadIn)
         '-----------------------------------
 
         If (iiLastUsbReadResult = LAST_USB_READ_RESULT__TIMEOUT) Then
@@ -605,11 +605,11 @@ Public Class GpShifterUSB
                 '2.  If I'm connected to a boot loader, tell it to keep waiting for a new update.
                 RaiseEvent ShifterUsbInfo("> Telling Boot Loader to wait for firmware update.")
 
-                lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__LET_ME_TALK_TO_BOOT_LOADER
+                lbyteBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__LET_ME_TALK_TO_BOOT_LOADER
 
                 '-----------------------------------
                 'Write to USB.
-                GenericWriteByteArrayToDevice(aForm, lsBytesToSend, lbyteBytesReadIn)
+                GenericWriteByteArrayToDevice(aForm, lbyteBytesToSend, lbyteBytesReadIn)
                 '-----------------------------------
 
                 If (iiLastUsbReadResult = LAST_USB_READ_RESULT__TIMEOUT) Then
@@ -633,11 +633,11 @@ Public Class GpShifterUSB
 
                 RaiseEvent ShifterUsbInfo("> Telling ELBELIA Quickshifter GP Application to give control to Boot Loader.")
 
-                lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__LET_ME_TALK_TO_BOOT_LOADER
+                lbyteBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__LET_ME_TALK_TO_BOOT_LOADER
 
                 '-----------------------------------
                 'Write to USB.
-                GenericWriteByteArrayToDevice(aForm, lsBytesToSend, lbyteBytesReadIn)
+                GenericWriteByteArrayToDevice(aForm, lbyteBytesToSend, lbyteBytesReadIn)
                 '-----------------------------------
 
                 If (iiLastUsbReadResult = LAST_USB_READ_RESULT__TIMEOUT) Then
@@ -713,11 +713,11 @@ Public Class GpShifterUSB
                     If (aForm.iHidDevice.CanCommunicate = True) Then
                         ' Asks again with &H41; only a 1,0 reply now counts as the boot
                         ' loader.
-                        lsBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__AM_I_TALKING_TO_BOOT_LOADER
+                        lbyteBytesToSend(0) = GpShifterVocabulary.APPLICATION_USB_COMMAND__AM_I_TALKING_TO_BOOT_LOADER
 
                         '-----------------------------------
                         'Write to USB.
-                        GenericWriteByteArrayToDevice(aForm, lsBytesToSend, lbyteBytesReadIn)
+                        GenericWriteByteArrayToDevice(aForm, lbyteBytesToSend, lbyteBytesReadIn)
                         '-----------------------------------
 
                         If (iiLastUsbReadResult = LAST_USB_READ_RESULT__TIMEOUT) Then

@@ -62,24 +62,24 @@ Partial Public Class frmMain
         Dim ui16TempUnsignedInt As UInt16,
             ui32TempUnsignedInt As UInt32
         Dim ui8EventType As Byte
-        Dim ui8NumberBytesRemaining As Integer
+        Dim iNumberBytesRemaining As Integer
 
         Dim ieTempEvent As structEvent
 
         ui32EventCount = 8  'This allows us to skip the first event (necessary since this routine gets called with the first event located at array index 8!)
 
         If aboolMostlyStoredEvents = True Then
-            ui8NumberBytesRemaining = 56  'If there the all bytes in the set are events, set the bytes left to this value!
+            iNumberBytesRemaining = 56  'If there the all bytes in the set are events, set the bytes left to this value!
         Else
             ' In real-time mode this is the 6-bit count from byte 7 (0–63). A count that is not a
             ' multiple of 8 still handles a full slot for the last partial group; for example, 12
             ' handles offsets 8 and 16.
-            ui8NumberBytesRemaining = aui32RemainingBytesToProcess
+            iNumberBytesRemaining = aui32RemainingBytesToProcess
         End If
 
         'NOTE:  all times in ADC data packets are unsigned 16 bit integers.  Once they get to the event log, they get converted to signed 32 bit integers.  Weird.
 
-        While ui8NumberBytesRemaining > 0
+        While iNumberBytesRemaining > 0
 
             ui8EventType = abaResultArray(ui32EventCount + 3)   'Looking at the last byte of the four-byte event type encoding...
 
@@ -95,7 +95,7 @@ Partial Public Class frmMain
 
 
                 Else
-                    ui8NumberBytesRemaining = 0
+                    iNumberBytesRemaining = 0
                     If aboolMostlyStoredEvents = True Then
                         TerminateStoredEventLoadingAndStartBuildingDisplayedLogFromExistingEvents()
                     End If
@@ -519,7 +519,7 @@ Partial Public Class frmMain
 
             ' The counter is an Integer despite its name, so going below zero is what ends the
             ' loop.
-            ui8NumberBytesRemaining -= 8
+            iNumberBytesRemaining -= 8
             ui32EventCount += 8
 
         End While

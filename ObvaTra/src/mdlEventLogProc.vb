@@ -216,7 +216,7 @@ Module mdlEventLogProc
             boolIsExtended As Boolean, _
             boolIsOnEvent As Boolean, _
             ui8Scratch As Byte, _
-            ui16RpmScratch As UInt16, _
+            ui16ValueScratch As UInt16, _
             ui32Scratch As UInteger, _
             i16Scratch As Int16, _
             ui16Scratch As UInt16, _
@@ -224,8 +224,8 @@ Module mdlEventLogProc
             dblScratch As Double, _
             strScratch As String, _
             timespanScratch As System.TimeSpan, _
-            iui16aPerStrokeValues As Byte(), _
-            ui8InitiatingGear As UInteger, _
+            ui8aStrategyByGear As Byte(), _
+            uiInitiatingGear As UInteger, _
             uiGearIndex As UInteger, _
             iVersionSelected As GpFirmwareInfo.FirmwareVersion, _
             iVersionUpgradedTo As GpFirmwareInfo.FirmwareVersion
@@ -276,18 +276,18 @@ Module mdlEventLogProc
                 ' dekagrams from bits 15-0. Its own line is left empty, and it is not written to
                 ' the RTF.
                 ui8Scratch = CByte((aEvent.iui32Data And &HFF0000) >> 16)
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535)
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535)
 
                 aForm.ZeroShiftOrBlipDataStructure()
                 aForm.iShiftOrBlipData.iuiOperationMaxMilliseconds = ui8Scratch
-                aForm.iShiftOrBlipData.iuiTriggeringForceInDekagrams = ui16RpmScratch
+                aForm.iShiftOrBlipData.iuiTriggeringForceInDekagrams = ui16ValueScratch
                 isDisplayLine.Clear()
 
             Case 3, 41, 78 ' shift start
                 ' Bits 18-16 hold the gear, 0-7, where 0 means unknown. Bits 15-0 hold the RPM,
                 ' and bits 23-20, read further down, hold the output type.
                 ui8Scratch = CByte((aEvent.iui32Data And &H70000) >> 16)
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535)
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535)
 
                 iWholeLogStatisticsTabulationData.iuiInitiatingGear = ui8Scratch
 
@@ -305,14 +305,14 @@ Module mdlEventLogProc
                 isDisplayLine.Append(", Gear: ")
                 isDisplayLine.Append(ui8Scratch.ToString())
                 isDisplayLine.Append(", RPM: ")
-                isDisplayLine.Append(ui16RpmScratch.ToString())
+                isDisplayLine.Append(ui16ValueScratch.ToString())
                 isDisplayLine.Append(", Trigger Force: ")
                 isDisplayLine.Append((aForm.iShiftOrBlipData.iuiTriggeringForceInDekagrams / 100.0).ToString("F1"))
                 isDisplayLine.Append(" Kg")
 
                 aForm.iShiftOrBlipData.iboolActionWasAShift = True
                 aForm.iShiftOrBlipData.iuiStartingGear = ui8Scratch
-                aForm.iShiftOrBlipData.iuiRpmAtOperationStart = ui16RpmScratch
+                aForm.iShiftOrBlipData.iuiRpmAtOperationStart = ui16ValueScratch
 
                 '------------------------------------------------------------------------
                 ' Store the triggering Output for this shift.
@@ -336,11 +336,11 @@ Module mdlEventLogProc
                 ui32Scratch = CUInt(aEvent.iui32Data >> 16 And 255)
                 ' Event 45/52 packs the actual shift duration in bits 15-8 and the milliseconds
                 ' saved in bits 7-0, so each is at most 255.
-                ui16RpmScratch = CUShort(aEvent.iui32Data >> 8 And 255) 'actual HMSS shift duration.
+                ui16ValueScratch = CUShort(aEvent.iui32Data >> 8 And 255) 'actual HMSS shift duration.
                 ui8Scratch = CByte(aEvent.iui32Data And 255) 'milliseconds saved.
 
                 aForm.iShiftOrBlipData.iboolWasHmssShift = True
-                aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds = ui16RpmScratch
+                aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds = ui16ValueScratch
                 aForm.iShiftOrBlipData.iuiHmssMillisecondsSaved = ui8Scratch
                 If aEvent.ibType = 52 Then
                     aForm.iShiftOrBlipData.iboolWasHmssShiftTypeA = True
@@ -359,7 +359,7 @@ Module mdlEventLogProc
 
             Case 4, 42, 79 ' shift finish
                 ui8Scratch = CByte((aEvent.iui32Data And &HFF0000) >> 16)
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535)
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535)
 
                 '------------------------------------------------------------------------
                 ' if a "HMSS quick shift" is occurring, one will add the duration of the shift to the count of shift durations
@@ -367,20 +367,20 @@ Module mdlEventLogProc
                 If aForm.iShiftOrBlipData.iboolWasHmssShift = True Then
                     ' The gear comes from the last shift or blip start, so the statistics depend
                     ' on each finish following its own start.
-                    ui8InitiatingGear = iWholeLogStatisticsTabulationData.iuiInitiatingGear
+                    uiInitiatingGear = iWholeLogStatisticsTabulationData.iuiInitiatingGear
                     'prevent memory violations by only accumulating data if the switch condition is within the range of the array elements.
-                    If (ui8InitiatingGear <= 7) Then
-                        iWholeLogStatisticsTabulationData.iuiaHmssTotalShiftDurationsByInitiatingGear(ui8InitiatingGear) += aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds
-                        iWholeLogStatisticsTabulationData.iuiaHmssTotalShiftCountsByInitiatingGear(ui8InitiatingGear) += 1
+                    If (uiInitiatingGear <= 7) Then
+                        iWholeLogStatisticsTabulationData.iuiaHmssTotalShiftDurationsByInitiatingGear(uiInitiatingGear) += aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds
+                        iWholeLogStatisticsTabulationData.iuiaHmssTotalShiftCountsByInitiatingGear(uiInitiatingGear) += 1
 
                         ' The lowest time starts at 100 in InitializeWholeLogStatisticsData. A
                         ' duration of 100 ms or more never lowers it, and the table treats 100 as
                         ' "no data".
-                        If aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds < iWholeLogStatisticsTabulationData.iuiaHmssLowestTimesByInitiatingGear(ui8InitiatingGear) Then
-                            iWholeLogStatisticsTabulationData.iuiaHmssLowestTimesByInitiatingGear(ui8InitiatingGear) = aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds
+                        If aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds < iWholeLogStatisticsTabulationData.iuiaHmssLowestTimesByInitiatingGear(uiInitiatingGear) Then
+                            iWholeLogStatisticsTabulationData.iuiaHmssLowestTimesByInitiatingGear(uiInitiatingGear) = aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds
                         End If
-                        If aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds > iWholeLogStatisticsTabulationData.iuiaHmssHighestTimesByInitiatingGear(ui8InitiatingGear) Then
-                            iWholeLogStatisticsTabulationData.iuiaHmssHighestTimesByInitiatingGear(ui8InitiatingGear) = aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds
+                        If aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds > iWholeLogStatisticsTabulationData.iuiaHmssHighestTimesByInitiatingGear(uiInitiatingGear) Then
+                            iWholeLogStatisticsTabulationData.iuiaHmssHighestTimesByInitiatingGear(uiInitiatingGear) = aForm.iShiftOrBlipData.iuiHmssActualShiftDurationInMilliseconds
                         End If
                     End If
                 End If
@@ -421,16 +421,16 @@ Module mdlEventLogProc
 
             Case 5
                 ui8Scratch = CByte((aEvent.iui32Data And &H70000) >> 16)
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535)
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535)
 
                 isDisplayLine.Append(", Gear: ")
                 isDisplayLine.Append(ui8Scratch.ToString())
                 isDisplayLine.Append(", RPM: ")
-                isDisplayLine.Append(ui16RpmScratch.ToString())
+                isDisplayLine.Append(ui16ValueScratch.ToString())
 
             Case 6, 43, 76 ' blip start
                 ui8Scratch = CByte((aEvent.iui32Data And &H70000) >> 16)
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535)
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535)
 
                 iWholeLogStatisticsTabulationData.iuiInitiatingGear = ui8Scratch
 
@@ -445,7 +445,7 @@ Module mdlEventLogProc
                 isDisplayLine.Append(", Gear: ")
                 isDisplayLine.Append(ui8Scratch.ToString)
                 isDisplayLine.Append(", RPM: ")
-                isDisplayLine.Append(ui16RpmScratch.ToString())
+                isDisplayLine.Append(ui16ValueScratch.ToString())
                 isDisplayLine.Append(", Trigger Force: ")
                 isDisplayLine.Append((aForm.iShiftOrBlipData.iuiTriggeringForceInDekagrams / 100.0).ToString("F1"))
                 isDisplayLine.Append(" Kg")
@@ -468,14 +468,14 @@ Module mdlEventLogProc
                 ' This reads back the gear just stored in the statistics record, which is the same
                 ' value as ui8Scratch above.
                 aForm.iShiftOrBlipData.iuiStartingGear = iWholeLogStatisticsTabulationData.iuiInitiatingGear
-                aForm.iShiftOrBlipData.iuiRpmAtOperationStart = ui16RpmScratch
+                aForm.iShiftOrBlipData.iuiRpmAtOperationStart = ui16ValueScratch
 
             Case 7, 44, 77 ' blip finish
                 '---------------------
                 ui32Scratch = CUInt((aEvent.iui32Data And &HFF0000) >> 16)
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535)
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535)
                 aForm.iShiftOrBlipData.iuiOperationMaxMilliseconds = ui32Scratch
-                aForm.iShiftOrBlipData.iuiTriggeringForceInDekagrams = ui16RpmScratch
+                aForm.iShiftOrBlipData.iuiTriggeringForceInDekagrams = ui16ValueScratch
 
                 '------------------------------------------------------------------------
                 ' Record blip completion in class providing per-settings-profile statistics
@@ -495,12 +495,12 @@ Module mdlEventLogProc
             Case 8 ' Speed Sensor Too Slow
 
                 ui8Scratch = CByte((aEvent.iui32Data And &H70000) >> 16)
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535)
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535)
 
                 isDisplayLine.Append(", Gear: ")
                 isDisplayLine.Append(ui8Scratch.ToString())
                 isDisplayLine.Append(", RPM: ")
-                isDisplayLine.Append(ui16RpmScratch.ToString())
+                isDisplayLine.Append(ui16ValueScratch.ToString())
 
             Case 49 ' Peak force last operation
                 '------------------------------------------------------------------------
@@ -535,11 +535,11 @@ Module mdlEventLogProc
                     ' and increment the count for the variable for the initiating gear.
                     ' NOTE: the "initiating gear" is the gear indicated when the shift START event was triggered.
                     '----------------------------------------------------------------------------------------------------------
-                    ui8InitiatingGear = iWholeLogStatisticsTabulationData.iuiInitiatingGear
+                    uiInitiatingGear = iWholeLogStatisticsTabulationData.iuiInitiatingGear
 
-                    If (ui8InitiatingGear <= 7) Then
-                        iWholeLogStatisticsTabulationData.iuiaPeakShiftForceTotalsInKgByInitiatingGear(ui8InitiatingGear) += dblScratch
-                        iWholeLogStatisticsTabulationData.iuiaPeakShiftForceCountsByInitiatingGear(ui8InitiatingGear) += 1
+                    If (uiInitiatingGear <= 7) Then
+                        iWholeLogStatisticsTabulationData.iuiaPeakShiftForceTotalsInKgByInitiatingGear(uiInitiatingGear) += dblScratch
+                        iWholeLogStatisticsTabulationData.iuiaPeakShiftForceCountsByInitiatingGear(uiInitiatingGear) += 1
                     End If
 
                 ElseIf aForm.iShiftOrBlipData.iboolActionWasABlip Then
@@ -548,12 +548,12 @@ Module mdlEventLogProc
                     ' and increment the count for the variable for the initiating gear.
                     ' NOTE: the "initiating gear" is the gear indicated when the blip START event was triggered. 
                     '----------------------------------------------------------------------------------------------------------
-                    ui8InitiatingGear = iWholeLogStatisticsTabulationData.iuiInitiatingGear
+                    uiInitiatingGear = iWholeLogStatisticsTabulationData.iuiInitiatingGear
 
                     'prevent memory violations by only accumulating data if the switch condition is within the range of the array elements.
-                    If (ui8InitiatingGear <= 7) Then
-                        iWholeLogStatisticsTabulationData.iuiaPeakBlipForceTotalsInKgByInitiatingGear(ui8InitiatingGear) += dblScratch
-                        iWholeLogStatisticsTabulationData.iuiaPeakBlipForceCountsByInitiatingGear(ui8InitiatingGear) += 1
+                    If (uiInitiatingGear <= 7) Then
+                        iWholeLogStatisticsTabulationData.iuiaPeakBlipForceTotalsInKgByInitiatingGear(uiInitiatingGear) += dblScratch
+                        iWholeLogStatisticsTabulationData.iuiaPeakBlipForceCountsByInitiatingGear(uiInitiatingGear) += 1
                     End If
                 End If
 
@@ -1151,14 +1151,14 @@ Module mdlEventLogProc
                 ' Seven strategy bytes: index 0, from data bits 23-16, is the unknown-gear
                 ' strategy. Indices 1-2 come from the data and 3-6 from the timestamp, most
                 ' significant byte first.
-                iui16aPerStrokeValues = New Byte(6) {}
-                iui16aPerStrokeValues(0) = CByte(aEvent.iui32Data >> 16 And 255)
-                iui16aPerStrokeValues(1) = CByte(aEvent.iui32Data >> 8 And 255)
-                iui16aPerStrokeValues(2) = CByte(aEvent.iui32Data And 255)
-                iui16aPerStrokeValues(3) = CByte(aEvent.iui32TimeStamp >> 24 And 255)
-                iui16aPerStrokeValues(4) = CByte(aEvent.iui32TimeStamp >> 16 And 255)
-                iui16aPerStrokeValues(5) = CByte(aEvent.iui32TimeStamp >> 8 And 255)
-                iui16aPerStrokeValues(6) = CByte(aEvent.iui32TimeStamp And 255)
+                ui8aStrategyByGear = New Byte(6) {}
+                ui8aStrategyByGear(0) = CByte(aEvent.iui32Data >> 16 And 255)
+                ui8aStrategyByGear(1) = CByte(aEvent.iui32Data >> 8 And 255)
+                ui8aStrategyByGear(2) = CByte(aEvent.iui32Data And 255)
+                ui8aStrategyByGear(3) = CByte(aEvent.iui32TimeStamp >> 24 And 255)
+                ui8aStrategyByGear(4) = CByte(aEvent.iui32TimeStamp >> 16 And 255)
+                ui8aStrategyByGear(5) = CByte(aEvent.iui32TimeStamp >> 8 And 255)
+                ui8aStrategyByGear(6) = CByte(aEvent.iui32TimeStamp And 255)
                 For uiGearIndex = 1 To ui8GearCount - 1
                     isDisplayLine.Append(uiGearIndex.ToString())
                     isDisplayLine.Append("-"c)
@@ -1166,11 +1166,11 @@ Module mdlEventLogProc
                     isDisplayLine.Append(": ")
                     ' Strategy numbers 0-4 map to names, and anything else shows as "Not
                     ' Recognized".
-                    isDisplayLine.Append(qsPowerReintroStrategyNameByNumber(iui16aPerStrokeValues(uiGearIndex)))
+                    isDisplayLine.Append(qsPowerReintroStrategyNameByNumber(ui8aStrategyByGear(uiGearIndex)))
                     isDisplayLine.Append(", ")
                 Next
                 isDisplayLine.Append("unknown: ")
-                isDisplayLine.Append(qsPowerReintroStrategyNameByNumber(iui16aPerStrokeValues(0)))
+                isDisplayLine.Append(qsPowerReintroStrategyNameByNumber(ui8aStrategyByGear(0)))
 
 
                 ' CAN Settings
@@ -1222,40 +1222,40 @@ Module mdlEventLogProc
                 ui8Scratch = CByte(aEvent.iui32Data And 255)
                 ' Here the RPM scratch counts the items listed. It decides where commas go and
                 ' whether "None" is printed.
-                ui16RpmScratch = 0
+                ui16ValueScratch = 0
                 If (ui8Scratch And &H1) <> 0 Then
                     isDisplayLine.Append("Speed Pulse Hz")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If (ui8Scratch And &H2) <> 0 Then
-                    If ui16RpmScratch > 0 Then
+                    If ui16ValueScratch > 0 Then
                         isDisplayLine.Append(", ")
                     End If
                     isDisplayLine.Append("RPM")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If (ui8Scratch And &H4) <> 0 Then
-                    If ui16RpmScratch > 0 Then
+                    If ui16ValueScratch > 0 Then
                         isDisplayLine.Append(", ")
                     End If
                     isDisplayLine.Append("Current Shift Force")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If (ui8Scratch And &H8) <> 0 Then
-                    If ui16RpmScratch > 0 Then
+                    If ui16ValueScratch > 0 Then
                         isDisplayLine.Append(", ")
                     End If
                     isDisplayLine.Append("Failsafe Mode")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If (ui8Scratch And &H10) <> 0 Then
-                    If ui16RpmScratch > 0 Then
+                    If ui16ValueScratch > 0 Then
                         isDisplayLine.Append(", ")
                     End If
                     isDisplayLine.Append("Moto2 Data")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
-                If (ui16RpmScratch = 0) Then
+                If (ui16ValueScratch = 0) Then
                     isDisplayLine.Append("None")
                 End If
 
@@ -1281,7 +1281,7 @@ Module mdlEventLogProc
                 isDisplayLine.Clear()
                 isDisplayLine.Append(isSubSettingsPrefix)
                 isDisplayLine.Append("Events Selected:  ")
-                ui16RpmScratch = 0
+                ui16ValueScratch = 0
                 ' Several event numbers share one heading. Any one of them selected shows the
                 ' heading once.
                 boolIsOnEvent = qboolCanEventBit(3) Or qboolCanEventBit(43) Or qboolCanEventBit(5) Or qboolCanEventBit(8) Or _
@@ -1291,77 +1291,77 @@ Module mdlEventLogProc
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Shift/Blip Started")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 boolIsOnEvent = qboolCanEventBit(4) Or qboolCanEventBit(44) Or qboolCanEventBit(79) Or qboolCanEventBit(77) Or qboolCanEventBit(52)
                 If boolIsOnEvent = True Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Shift/Blip Ended")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(49) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Shift/Blip Info")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(38) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("New Gear Confirmed")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(87) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("""Fast Gears"" New Gear Predicted")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(48) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Gear Learning Started with Reason")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(35) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Gear Learning Phase Change")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(36) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Gear Learning -- Percent Done with Phase 1")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(37) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Gear Learning -- Phase 2 -- % Done with Current Gear")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(1) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Reset")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(29) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Entered Failsafe Mode")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
                 If qboolCanEventBit(20) Then
                     isDisplayLine.AppendLine()
                     isDisplayLine.Append(isSubSubSettingsPrefix)
                     isDisplayLine.Append("Continuous Self-Check Reporting")
-                    ui16RpmScratch += 1
+                    ui16ValueScratch += 1
                 End If
 
-                If ui16RpmScratch = 0 Then
+                If ui16ValueScratch = 0 Then
                     isDisplayLine.Append("None")
                 End If
 
@@ -1568,12 +1568,12 @@ Module mdlEventLogProc
                 ' event PARSING: pare out gear and RPM, which are encoded together in this event.
                 '-----------------------------------------------------------------------
                 ui8Scratch = CByte((aEvent.iui32Data And &H70000) >> 16) 'gear in bits 18-16
-                ui16RpmScratch = CUShort(aEvent.iui32Data And 65535) 'rpms in bottom 16 bits.
+                ui16ValueScratch = CUShort(aEvent.iui32Data And 65535) 'rpms in bottom 16 bits.
 
                 isDisplayLine.Append(", Gear: ")
                 isDisplayLine.Append(ui8Scratch.ToString())
                 isDisplayLine.Append(", RPM: ")
-                isDisplayLine.Append(ui16RpmScratch.ToString())
+                isDisplayLine.Append(ui16ValueScratch.ToString())
 
             Case 98
 
@@ -1618,7 +1618,7 @@ Module mdlEventLogProc
                     ui64BitScratch = aEvent.iui32Data And 255
                     ' Event 99 packs three bytes: bits 7-0 are the top byte of the map, bits 15-8
                     ' the keyed tooth count and bits 23-16 the key width.
-                    ui16RpmScratch = CUShort((aEvent.iui32Data And &HFF00) >> 8)
+                    ui16ValueScratch = CUShort((aEvent.iui32Data And &HFF00) >> 8)
                     ui8Scratch = CByte((aEvent.iui32Data And &HFF0000) >> 16)
 
                     ' This completes the 64-bit power-stroke map started by event 98. Example: a
@@ -1631,13 +1631,13 @@ Module mdlEventLogProc
                     isDisplayLine.Append("Confirmed(")
                     If aForm.iShifterConfigData.iui8RpmPulseWheelUnkeyedToothCount = 0 Then
                         isDisplayLine.Append(" (Keyed CPS Teeth: ")
-                        isDisplayLine.Append(ui16RpmScratch.ToString)
+                        isDisplayLine.Append(ui16ValueScratch.ToString)
                         isDisplayLine.Append("  Key Width: ")
                         isDisplayLine.Append(ui8Scratch.ToString)
                         isDisplayLine.Append("  Bits: ")
                         ' For a keyed crank sensor the map length is twice the keyed tooth count.
                         ' Example: 12 teeth gives 24 bits.
-                        ui8Scratch = CByte(ui16RpmScratch * 2)
+                        ui8Scratch = CByte(ui16ValueScratch * 2)
                         isDisplayLine.Append(ui8Scratch.ToString)
                         isDisplayLine.Append(")")
                     Else
