@@ -70,6 +70,8 @@ Public Class ShifterJobTests
             f.chkKMH.Checked = True
             UiDriver.WaitFor(Function() Double.Parse(ui.Field(Of Label)("lblSpeed").Text) > lMph)
             Assert.InRange(Double.Parse(ui.Field(Of Label)("lblSpeed").Text) / lMph, 1.55, 1.67)
+            ' 120 Hz / 8 pulses = 15 sprocket turns a second, × 0.6595 m × 3600 / 1000 ≈ 36 km/h.
+            Assert.Equal("36", ui.Field(Of Label)("lblSpeed").Text)
 
             File.WriteAllBytes(sh.Path("realtime.bin"), ShifterFolder.Events(3, 1))
             UiDriver.WaitFor(Function() f.txtRealTimeEventLog.Text.Contains("Shift Start"))

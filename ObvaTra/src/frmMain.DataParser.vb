@@ -626,12 +626,12 @@ Partial Public Class frmMain
             '-------- NEW METHOD -----------
 
             ' convert incomming value
-            fRevsPerSecLeft = ui16TempUnsignedInt * FrontInputPulsesPerSprocketRotation
+            fRevsPerSecLeft = ui16TempUnsignedInt
             ' This is a Double division, so a pulse count of 0 gives NaN rather than an exception.
-            ' For example, 100 Hz with 8 pulses gives 100 × 2 / 8 = 25.
+            ' For example, 100 Hz with 8 pulses gives 100 / 8 = 12.5.
             fRevsPerSecRight = fRevsPerSecLeft / updInput_PulsesPerFrontSprocketRotation.Value
 
-            ' Worked through: 25 × 3600 = 90000, × 0.6595 = 59355, / 1000 ≈ 59 km/h, or about 37
+            ' Worked through: 12.5 × 3600 = 45000, × 0.6595 = 29678, / 1000 ≈ 30 km/h, or about 18
             ' mph after the conversion below.
             RevsPerHour = fRevsPerSecRight * 3600
 

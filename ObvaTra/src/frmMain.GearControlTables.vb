@@ -203,6 +203,8 @@ Partial Public Class frmMain
 		' hides the 6-to-7 row.
 		iaHmssCriteriaControls(7).irefGearLabel = lblHmssCriterionGear6
 
+		' The unknown-gear row has no use check box of its own (its tab order leaves no place for
+		' one), so slot 0 shares the first gear's, as slot 7 shares the sixth gear's.
 		iaHmssCriteriaControls(0).irefUseCheckbox = chkUseHmssGear1
 		iaHmssCriteriaControls(1).irefUseCheckbox = chkUseHmssGear1
 		iaHmssCriteriaControls(2).irefUseCheckbox = chkUseHmssGear2
