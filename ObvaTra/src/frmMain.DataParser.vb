@@ -578,17 +578,10 @@ Partial Public Class frmMain
             Dim TireNumberLeft As Double
             Dim TireNumberMiddle As Double
             Dim TireNumberRight As Double
-            Dim InputPulsesPerSprocketRotation As UInt32
-            Dim FrontInputPulsesPerSprocketRotation As UInt32
 
             TireNumberLeft = updTireNumber1.Value
             TireNumberMiddle = updTireNumber2.Value
             TireNumberRight = updTireNumber3.Value
-
-            InputPulsesPerSprocketRotation = updInput_PulsesPerFrontSprocketRotation.Value
-
-            'This assumes the horizon sensor is mounted at either the 90 or 270 degree mark on the sprocket and makes this read at 1/4 collection
-            FrontInputPulsesPerSprocketRotation = InputPulsesPerSprocketRotation / 4
 
 
             'New ratio method
